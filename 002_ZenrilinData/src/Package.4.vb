@@ -220,15 +220,15 @@ Partial Public Class Package
             If ChannelRow("Flow") = "Tx" Then
                 m_EventsEnabled = False
 
-                Dim TimingSetRows As DataRow() = m_DataAccess.GetChildRows(Global.TABLENAME.TRANSMISSIONDEF, Global.TABLENAME.TIMINGSET, CLng(ChannelRow("TransmissionDefID")), "")
+                Dim TimingSetRows As DataRow() = m_DataAccess.GetChildRows([Global].TABLENAME.TRANSMISSIONDEF, [Global].TABLENAME.TIMINGSET, CLng(ChannelRow("TransmissionDefID")), "")
                 Dim MinorCycleRows As DataRow()
                 Dim TransmitItemRows As DataRow()
                 Dim MinorCycleRow, TransmitItemRow, TimingSetRow As DataRow
 
                 For Each TimingSetRow In TimingSetRows
-                    MinorCycleRows = m_DataAccess.GetChildRows(Global.TABLENAME.TIMINGSET, Global.TABLENAME.MINORCYCLE, CLng(TimingSetRow("ID")), "")
+                    MinorCycleRows = m_DataAccess.GetChildRows([Global].TABLENAME.TIMINGSET, [Global].TABLENAME.MINORCYCLE, CLng(TimingSetRow("ID")), "")
                     For Each MinorCycleRow In MinorCycleRows
-                        TransmitItemRows = m_DataAccess.GetChildRows(Global.TABLENAME.MINORCYCLE, Global.TABLENAME.TRANSMITITEM, CLng(MinorCycleRow("ID")), "")
+                        TransmitItemRows = m_DataAccess.GetChildRows([Global].TABLENAME.MINORCYCLE, [Global].TABLENAME.TRANSMITITEM, CLng(MinorCycleRow("ID")), "")
                         For Each TransmitItemRow In TransmitItemRows
                             If IsDBNull(TransmitItemRow("LabelID")) = True OrElse TransmitItemRow("LabelID") = -1 Then
                                 Me.Update_TransmitItem(CLng(TransmitItemRow("ID")), CLng(TimingSetRow("ID")), CLng(MinorCycleRow("ID")), CStr(TransmitItemRow("Comment")), "", "", NewID, -1, -1, CInt(TransmitItemRow("WordCount")), CStr(TransmitItemRow("Bus")), CStr(TimingSetRow("Parity")))
@@ -301,7 +301,7 @@ Partial Public Class Package
 
         Dim NewID As Long = m_DataAccess.Update_Label(ID, ChannelID, Name, Octal, EquipID, SDISpecified, SSM, Comment, Name00, Name01, Name10, Name11, Logged)
 
-        Dim Rows As DataRow() = Me.GetRows(Global.TABLENAME.TRANSMITITEM, "LabelID = " & ID, "")
+        Dim Rows As DataRow() = Me.GetRows([Global].TABLENAME.TRANSMITITEM, "LabelID = " & ID, "")
         For Each Row In Rows
             ' When receive rows were added or removed, transmit items using this label are
             ' deleted. Otherwise only their names are rebuilt from the updated label.
@@ -347,7 +347,7 @@ Partial Public Class Package
             If Rows.Length > 30 Then
                 m_EventsEnabled = True
                 '  No need to recompile the data stream, but timing set parity needs updating.
-                RaiseEvent Data_Changed(DATAACCESSMETHOD.Update, Global.TABLENAME.TRANSMISSIONDEF, ParentTimingSetID, True, -1)
+                RaiseEvent Data_Changed(DATAACCESSMETHOD.Update, [Global].TABLENAME.TRANSMISSIONDEF, ParentTimingSetID, True, -1)
             End If
         Else
             ' Outside ARINC 717, transmit items using the label are deleted outright.

@@ -354,7 +354,7 @@ Partial Public Class ZenrilinXML
             ' Rows.Add reject a row with no ID.
             Me.columnID.AllowDBNull = False
             Me.columnID.Unique = True
-            Me.columnID.Namespace = "http://www.raldemex-ltd.com/zenrilin.xsd"
+            Me.columnID.Namespace = "http://www.vendor.example/zenrilin.xsd"
         End Sub
 
         Public Function NewMinorCycleRow() As MinorCycleRow
@@ -780,12 +780,12 @@ Partial Public Class ZenrilinXML
             Me.Constraints.Add(New UniqueConstraint("TransmissionItem_PK", New DataColumn() {Me.columnID}, True))
             ' The three foreign-key attributes share the schema namespace with ID. XML that is
             ' read or written must qualify them the same way.
-            Me.columnLabelID.Namespace = "http://www.raldemex-ltd.com/zenrilin.xsd"
-            Me.columnMsgSourceID.Namespace = "http://www.raldemex-ltd.com/zenrilin.xsd"
-            Me.columnMsgDestinationID.Namespace = "http://www.raldemex-ltd.com/zenrilin.xsd"
+            Me.columnLabelID.Namespace = "http://www.vendor.example/zenrilin.xsd"
+            Me.columnMsgSourceID.Namespace = "http://www.vendor.example/zenrilin.xsd"
+            Me.columnMsgDestinationID.Namespace = "http://www.vendor.example/zenrilin.xsd"
             Me.columnID.AllowDBNull = False
             Me.columnID.Unique = True
-            Me.columnID.Namespace = "http://www.raldemex-ltd.com/zenrilin.xsd"
+            Me.columnID.Namespace = "http://www.vendor.example/zenrilin.xsd"
         End Sub
 
         Public Function NewTransmitItemRow() As TransmitItemRow
