@@ -432,7 +432,7 @@ GetChildError:
         ' returns the number of rows in Table
         On Error GoTo RowCountErr
         If Filter = "" Then
-            Return m_DataSet.Tables(TableSchema(Table).TableName).Rows.Count
+            Return m_DataSet.Tables(TableSchema(Table).TableName).Select().Length
         Else
             Dim Rows() As DataRow
             ' The filter uses the same expression syntax as GetRows.

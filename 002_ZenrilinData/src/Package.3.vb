@@ -514,13 +514,17 @@ Partial Public Class Package
 
         row = m_DataAccess.GetRow(TABLENAME.MILSTD1553, m_MILSTD1553ID)
 
-        ' The bus controller definition is taken from the stored row, not from the cached field,
-        ' and is deleted only when that column is not NULL.
+        ' The bus controller and RT emulator definitions are taken from the stored row, not from
+        ' the cached fields, and each is deleted only when its column is not NULL.
         If Not IsDBNull(row("TransmissionDefID")) Then
             m_DataAccess.DeleteRow(TABLENAME.TRANSMISSIONDEF, CLng(row("TransmissionDefID")))
         End If
+        If Not IsDBNull(row("RTemDefID")) Then
+            m_DataAccess.DeleteRow(TABLENAME.TRANSMISSIONDEF, CLng(row("RTemDefID")))
+        End If
 
         m_MILSTD1553TransmissionDefID = -1
+        m_MILSTD1553RTemDefID = -1
 
         data = m_DataAccess.DeleteRow(TABLENAME.MILSTD1553, m_MILSTD1553ID)
         ErrorCheck(data, DATAACCESSMETHOD.Delete, "MILSTD1553", m_MILSTD1553ID, False, -1)

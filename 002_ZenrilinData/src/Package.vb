@@ -209,6 +209,7 @@ Error_Handler:
         m_MILSTD1553ID = -1
 
         m_MILSTD1553TransmissionDefID = -1
+        m_MILSTD1553RTemDefID = -1
 
         'File name and error text cleared
         m_FileName = ""
@@ -318,6 +319,7 @@ Error_Handler:
                     m_MILSTD1553TransmissionDefID = vDefRow("ID")
                 End If
             End If
+            If Not IsDBNull(vItemResults(0)("RTemDefID")) Then m_MILSTD1553RTemDefID = vItemResults(0)("RTemDefID")
 
         End If
 
