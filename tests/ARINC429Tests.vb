@@ -120,6 +120,7 @@ Public Class ARINC429Tests
         Assert.Equal("ARINC 717 WORDS Transmitter", pkg.GetRow(TABLENAME.TRANSMISSIONDEF, defID)("Name"))
         Dim setID As Long = pkg.Add_Set(defID, "Frame", 1000, True, "", 0, "Odd")
         Assert.Equal(256L, pkg.GetRowCount(TABLENAME.TRANSMITITEM, "LabelID IS NULL"))
+        Assert.Equal("03. Word (001)", pkg.GetRows(TABLENAME.TRANSMITITEM, "Index = 3")(0)("Name"))
 
         Dim label As Long = AddLabel(pkg, tx, "001")
         Assert.Equal(0L, pkg.GetRowCount(TABLENAME.TRANSMITITEM, "LabelID IS NULL"))

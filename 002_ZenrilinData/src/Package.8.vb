@@ -22,7 +22,7 @@ Partial Public Class Package
         ' On a clash nothing is changed, and the caller gets -1 with the reason in
         ' m_ErrorText.
         If Check_RTemSubaddress(RTemSetID, CInt(MsgDR.Item("SubAddress")), ID) = False Then
-            m_ErrorText = "This RT has already defined the data on this subaddress (" & DR.Item("SubAddress") & "). Please edit the existing RT data to continue."
+            m_ErrorText = "This RT has already defined the data on this subaddress (" & MsgDR.Item("SubAddress") & "). Please edit the existing RT data to continue."
             Return -1
         End If
 
