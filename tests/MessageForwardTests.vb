@@ -73,26 +73,6 @@ Public Class MessageForwardTests
         End Try
     End Sub
 
-    ' Closes every form but the main one, as a user answers a message box; counts what it closed.
-    Private Class MessageBoxCloser
-        Inherits Windows.Forms.Timer
-
-        Public Closed As Integer
-
-        Public Sub New(ByVal Main As Form)
-            Interval = 100
-            AddHandler Tick, Sub()
-                                 For Each Open As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                     If Not Open Is Main Then
-                                         Open.Close()
-                                         Closed = Closed + 1
-                                     End If
-                                 Next
-                             End Sub
-            Start()
-        End Sub
-    End Class
-
     ' Raises a control's protected On<Event> as Windows Forms does for a key press or a focus change.
     Private Sub Raise(ByVal Target As Control, ByVal Method As String, ByVal Args As EventArgs)
         GetType(Control).GetMethod(Method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Target, New Object() {Args})
