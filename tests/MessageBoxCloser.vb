@@ -1,3 +1,6 @@
+' Windows and message boxes belong to the whole process, so the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' Answers the message boxes that the code under test shows, as a user would: it presses the
 ' button that gives Answer, or closes the box, and counts the boxes it answered.
 Public Class MessageBoxCloser
