@@ -20,6 +20,13 @@ Public Class PackageTests
         Assert.True(pkg.Locked)
         Assert.False(pkg.ReadOnlyDef)
         Assert.Equal("Test Package Display Def", pkg.GetDisplayDef()("Name"))
+
+        pkg.Update_Package("Renamed", "Other", "", "", "", "", 7, False, True, "Project")
+        Assert.Equal("Other", pkg.GetPackage()("Author"))
+        Assert.Equal("Renamed", pkg.PackageName)
+        Assert.False(pkg.Locked)
+        Assert.True(pkg.ReadOnlyDef)
+        Assert.Equal(CLng(pkg.GetPackage()("ID")), pkg.ID)
     End Sub
 
     <Fact>
@@ -37,15 +44,24 @@ Public Class PackageTests
         Assert.Equal(fileName, loaded.FileName)
         Assert.Equal(1L, loaded.GetRowCount(TABLENAME.LABEL))
         Assert.Equal("ARINC 429 > CH1 > ALT (203)", loaded.GetParentage(TABLENAME.LABEL, CLng(loaded.GetRows(TABLENAME.LABEL)(0)("ID"))))
+        loaded.Close()
+        Assert.Equal("", loaded.PackageName)
+        Assert.Equal(0L, loaded.GetRowCount(TABLENAME.LABEL))
         File.Delete(fileName)
     End Sub
 
     <Fact>
-    Public Sub Load_MissingFile_FailsWithLastError()
+    Public Sub Load_MissingOrInvalidFile_FailsWithLastError()
         Dim pkg As New Package("Zenrilin")
         Assert.False(pkg.Load("/no/such/package.xml"))
         Assert.Contains("/no/such/package.xml", pkg.LastError)
         Assert.Equal("", pkg.LastError)
+
+        Dim fileName As String = Path.GetTempFileName()
+        File.WriteAllText(fileName, "not a package")
+        Assert.False(pkg.Load(fileName))
+        Assert.Contains("Invalid or missing Package File", pkg.LastError)
+        File.Delete(fileName)
     End Sub
 
 End Class
