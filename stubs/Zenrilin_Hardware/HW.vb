@@ -45,6 +45,7 @@ Public Class HW
         Device.StartTicks()
         m_Running = True
         For Each Channel As M1553.Channel In m_Channels
+            Channel.Clear()
             If Channel.AllowBusControl And Channel.BusController.Enabled Then
                 Dim Controller As M1553.BusController = Channel.BusController
                 Dim Bus As New Threading.Thread(Sub()

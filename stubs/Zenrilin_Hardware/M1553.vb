@@ -75,6 +75,13 @@ Namespace M1553
             Next
         End Sub
 
+        ' Every message starts a test from a count of 0 and all-zero words.
+        Friend Sub Clear()
+            For Each Message As Message In Messages()
+                Message.Clear()
+            Next
+        End Sub
+
         Private Function Messages() As List(Of Message)
             Dim List As New List(Of Message)
             For Each Terminal As RT In m_RTs
@@ -162,6 +169,14 @@ Namespace M1553
             SyncLock Me
                 m_LiveCount = m_LiveCount + 1
                 Words.CopyTo(m_LiveWords, 0)
+            End SyncLock
+        End Sub
+
+        Friend Sub Clear()
+            SyncLock Me
+                m_LiveCount = 0
+                Array.Clear(m_LiveWords, 0, m_LiveWords.Length)
+                Refresh()
             End SyncLock
         End Sub
 
