@@ -142,6 +142,14 @@ Public Class MILSTD1553Tests
         Assert.Equal("Imported Imported INS", pkg.GetRow(TABLENAME.RT, target)("Name"))
         Assert.Equal(2, pkg.GetChildRows(TABLENAME.RT, TABLENAME.MESSAGE, target).Length)
         Assert.Equal("VECTOR", pkg.GetChildRows(TABLENAME.MESSAGE, TABLENAME.WORD, targetMode)(0)("Name"))
+
+        ' As a new RT, which has no mode-code message, the file's one is added with its words.
+        pkg.Delete_RT(newID)
+        newID = -1
+        Assert.True(pkg.Import_RT(fileName, newID, name))
+        Assert.Equal(2, pkg.GetChildRows(TABLENAME.RT, TABLENAME.MESSAGE, newID).Length)
+        Dim added As DataRow = pkg.GetRows(TABLENAME.MESSAGE, "ID_0 = " & newID & " AND SubAddress = 0")(0)
+        Assert.Equal("VECTOR", pkg.GetChildRows(TABLENAME.MESSAGE, TABLENAME.WORD, added("ID"))(0)("Name"))
         File.Delete(fileName)
     End Sub
 

@@ -88,6 +88,13 @@ Public Class ScheduleTests
         Assert.Contains("period is too small", pkg.LastError)
         Assert.Equal(-1L, pkg.Update_Set(s, "S1", 0.5, True, "", 4, "Odd"))
         Assert.Contains("invalid minor cycle period of 0.5ms", pkg.LastError)
+        ' A fractional period is checked as it is: items of 2.14 ms fit in 2.5 ms.
+        Dim f As Long = pkg.Add_Set(bc, "S2", 3, True, "", 4, "Odd")
+        Dim fm As Long = pkg.Add_MinorCycle(f, "M1")
+        pkg.Add_TransmitItem(f, fm, "", "", "", -1, Source, -1, 32, "A", "Odd")
+        pkg.Add_TransmitItem(f, fm, "", "", "", -1, Other, -1, 32, "A", "Odd")
+        pkg.Add_TransmitItem(f, fm, "", "", "", -1, Source, Destination, 32, "A", "Odd")
+        Assert.NotEqual(-1L, pkg.Update_Set(f, "S2", 2.5, True, "", 4, "Odd"))
 
         Dim tx As Long = pkg.GetRow(TABLENAME.CHANNEL, Channel)("TransmissionDefID")
         Dim a As Long = pkg.Add_Set(tx, "A1", 0.5, True, "", 4, "Odd")
@@ -98,7 +105,7 @@ Public Class ScheduleTests
 
         ' Deleting a message takes its transmit items with it.
         pkg.Delete_Message(Source)
-        Assert.Equal(0L, pkg.GetRowCount(TABLENAME.TRANSMITITEM, "MsgSourceID IS NOT NULL"))
+        Assert.Equal(0L, pkg.GetRowCount(TABLENAME.TRANSMITITEM, "MsgSourceID = " & Source))
     End Sub
 
     <Fact>

@@ -218,7 +218,7 @@ Partial Public Class Package
         Return GetA429TransmitItemTime * (32 + InterwordGap)
     End Function
 
-    Private Function Check_M1553SetPeriod(ByVal SetID As Long, ByVal NewPeriod As Long, Optional ByVal IntermessageGap As Long = -1) As Boolean
+    Private Function Check_M1553SetPeriod(ByVal SetID As Long, ByVal NewPeriod As Decimal, Optional ByVal IntermessageGap As Long = -1) As Boolean
         Dim DR As DataRow
 
         For Each DR In GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "Index")

@@ -553,7 +553,7 @@ Error_Handler:
         Dim vDoubleWord As Boolean, vLogged As Boolean
         Dim vMessageID As Long, vResult As Long
         Dim vRow As DataRow, vWordRow As DataRow, vDataItemRow As DataRow, vReceiveRow As DataRow
-        Dim vMessages() As DataRow, vWords() As DataRow, vDataItems() As DataRow
+        Dim vMessages() As DataRow, vWords() As DataRow, vDataItems() As DataRow, vModeCodeRows() As DataRow
         Dim vNewID As Long
         Dim vRTNumber As Integer
         Dim vTable As DataTable
@@ -626,10 +626,15 @@ Error_Handler:
                 End If
 
                 ' Under MIL-STD-1553, subaddresses 0 and 31 carry mode codes. Those messages are
-                ' looked up under the imported RT by flow, not added, and the first match is used.
+                ' looked up under the imported RT by flow and the first match is used; where the
+                ' RT has none, the message is added.
+                vModeCodeRows = Nothing
                 If vRow("SubAddress") = "0" Or vRow("SubAddress") = "31" Then
-                    'Mode code messages already exist, find the matching one
-                    vMessageID = m_DataAccess.GetRows(TABLENAME.MESSAGE, "ID_0 = " & CStr(vNewID) & " AND (SubAddress = '0' OR SubAddress = '31') AND Flow = '" & vRow("Flow") & "'", "")(0)("ID")
+                    'Find the matching mode code message, if the RT already has one
+                    vModeCodeRows = m_DataAccess.GetRows(TABLENAME.MESSAGE, "ID_0 = " & CStr(vNewID) & " AND (SubAddress = '0' OR SubAddress = '31') AND Flow = '" & vRow("Flow") & "'", "")
+                End If
+                If Not vModeCodeRows Is Nothing AndAlso vModeCodeRows.Length > 0 Then
+                    vMessageID = vModeCodeRows(0)("ID")
                 Else
                     vMessageID = Add_Message(vNewID, vRow("Name"), vRow("Flow"), vRow("comment"), vRow("SubAddress"), vLogged)
                 End If
