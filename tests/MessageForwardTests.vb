@@ -104,6 +104,13 @@ Public Class MessageForwardTests
             Raise(Gap, "OnValidating", Empty)
             Assert.False(Empty.Cancel)
             Assert.Equal("25", Gap.Text)
+
+            ' Pasted text that is no number is refused like a value out of range.
+            Dim NotANumber As New System.ComponentModel.CancelEventArgs()
+            Polling.Text = "-"
+            Raise(Polling, "OnValidating", NotANumber)
+            Assert.True(NotANumber.Cancel)
+            Assert.Equal(2, Closer.Closed)
             Polling.Text = "100"
         Finally
             Closer.Stop()

@@ -54,9 +54,9 @@ Module [Global]
             sender.Text = DefaultValue
         End If
 
-        ' Returns True when the value is out of range, after warning and selecting the text for
-        ' re-entry.
-        If sender.Text > Max Or sender.Text < Min Then
+        ' Returns True when the text is not a number or the value is out of range, after warning
+        ' and selecting the text for re-entry.
+        If Not IsNumeric(sender.Text) OrElse (sender.Text > Max Or sender.Text < Min) Then
             MsgBox("The specified value for " & FieldName & " must be between " & _
                    Min & " and " & Max & ".", MsgBoxStyle.Exclamation, "Invalid Value")
             sender.selectall()

@@ -273,8 +273,9 @@ Public Class Main
         Dim Timeticks As Long = _Device.TimeTickCount
 
         ' A tick count more than 2000 above the last stored one stops the test and returns before
-        ' any refresh, so no data is forwarded on that poll.
-        If (Timeticks - _TimeTicks) > 2000 Then
+        ' any refresh, so no data is forwarded on that poll. The first poll of a test only stores
+        ' the count.
+        If _TimeTicks <> -1 And (Timeticks - _TimeTicks) > 2000 Then
 
             DiagnosticLog("The Device (" & _Device.Serial & ") has stopped producing timeticks at " & CStr(_TimeTicks) & "(" & CStr(Timeticks) & "). The Test will now stop.")
             ' The button still reads "Stop" here, so this click runs the stop branch: the timer
