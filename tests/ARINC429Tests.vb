@@ -122,6 +122,14 @@ Public Class ARINC429Tests
         Assert.Equal(256L, pkg.GetRowCount(TABLENAME.TRANSMITITEM, "LabelID IS NULL"))
         Assert.Equal("03. Word (001)", pkg.GetRows(TABLENAME.TRANSMITITEM, "Index = 3")(0)("Name"))
 
+        ' SSM and parity reach the other items of a label past the word items, which have none.
+        Dim spare As Long = AddLabel(pkg, tx, "002")
+        Dim cycle As Long = pkg.GetParentRow(TABLENAME.TRANSMITITEM, pkg.GetRows(TABLENAME.TRANSMITITEM)(0)("ID"))("ID")
+        Dim first As Long = pkg.Add_TransmitItem(setID, cycle, "", "", "", spare, -1, -1, 0, "", "Odd")
+        Dim second As Long = pkg.Add_TransmitItem(setID, cycle, "", "", "", spare, -1, -1, 0, "", "Odd")
+        Assert.Equal(0L, pkg.Update_TransmitItem(first, setID, cycle, "", "", "11", spare, -1, -1, 0, "", "Even"))
+        Assert.Equal({"11", "Even"}, {pkg.GetRow(TABLENAME.TRANSMITITEM, second)("SSM"), pkg.GetRow(TABLENAME.TRANSMITITEM, second)("Parity")})
+
         Dim label As Long = AddLabel(pkg, tx, "001")
         Assert.Equal(0L, pkg.GetRowCount(TABLENAME.TRANSMITITEM, "LabelID IS NULL"))
         Assert.Equal(256L, pkg.GetRowCount(TABLENAME.TRANSMITITEM, "LabelID = " & label))
@@ -155,6 +163,14 @@ Public Class ARINC429Tests
         Assert.Equal("Imported NAV", pkg.GetRow(TABLENAME.CHANNEL, target)("Name"))
         Assert.Equal("Tx", pkg.GetRow(TABLENAME.CHANNEL, target)("Flow"))
         Assert.Single(pkg.GetChildRows(TABLENAME.CHANNEL, TABLENAME.LABEL, target))
+
+        ' A label the file holds only in part stops the import, and events come back on.
+        File.WriteAllText(fileName, File.ReadAllText(fileName).Replace("<Octal>310</Octal>", ""))
+        Try
+            pkg.Import_Channel(fileName, -1, name)
+        Catch
+        End Try
+        Assert.True(pkg.EventsEnabled)
         File.Delete(fileName)
     End Sub
 

@@ -172,6 +172,8 @@ Public Class DisplayAndEditingTests
         Assert.Equal(ch, pkg.GetParentRow(TABLENAME.LABEL, alt)("ID"))
         Assert.Equal("ARINC 429 > CH1 > ALT (203)", pkg.GetParentage(TABLENAME.LABEL, alt))
         Assert.Equal("ALT (203)", pkg.GetParentage(TABLENAME.LABEL, alt, False, "", False))
+        Assert.Equal("", pkg.GetParentage(TABLENAME.LABEL, 99))
+        Assert.Equal("", pkg.GetParentage(TABLENAME.ARINC429, pkg.GetARINC429()("ID"), False))
         Assert.Equal("Rx", pkg.GetFlow(TABLENAME.LABELDATAITEM, item))
         Assert.Equal(TABLENAME.TIMINGSET, pkg.ResolveTableName("Set"))
         Assert.Equal(CType(0, TABLENAME), pkg.ResolveTableName("Nothing"))
@@ -182,6 +184,12 @@ Public Class DisplayAndEditingTests
         Dim flow As String = ""
         Assert.Equal("MIL-STD 1553 > INS (4) > NAV (9)", pkg.GetParentage(TABLENAME.MESSAGE, msg, True, flow))
         Assert.Equal("Tx", flow)
+
+        ' A message with an empty flow passes the walk on to its parents, which have none.
+        Dim word As Long = pkg.Add_Word(pkg.Add_Message(pkg.GetParentRow(TABLENAME.MESSAGE, msg)("ID"), "SPARE", "", "", 10, False), "W", "", 0, False)
+        Dim walk As Task(Of String) = Task.Run(Function() pkg.GetFlow(TABLENAME.WORD, word))
+        Assert.True(walk.Wait(5000))
+        Assert.Equal("", walk.Result)
     End Sub
 
     <Fact>

@@ -27,6 +27,15 @@ Public Class PackageTests
         Assert.False(pkg.Locked)
         Assert.True(pkg.ReadOnlyDef)
         Assert.Equal(CLng(pkg.GetPackage()("ID")), pkg.ID)
+
+        ' An update that finds no package row changes nothing that the package caches.
+        pkg.Close()
+        Dim closedID As Long = pkg.ID
+        pkg.Update_Package("Gone", "", "", "", "", "", 7, True, False, "Project")
+        Assert.Contains("updating", pkg.LastError)
+        Assert.Equal("", pkg.PackageName)
+        Assert.False(pkg.Locked)
+        Assert.Equal(closedID, pkg.ID)
     End Sub
 
     <Fact>
@@ -35,6 +44,8 @@ Public Class PackageTests
         Dim pkg As Package = NewPackage()
         Dim channelID As Long = pkg.Add_Channel("CH1", "Rx", "High", 100, 10, "", "", "", False)
         pkg.Add_Label(channelID, "ALT", "203", 0, False, "", "", "", "", "", "", False)
+        Assert.False(pkg.Save("/no/such/dir/package.xml"))
+        Assert.True(pkg.Modified)
         Assert.True(pkg.Save(fileName))
         Assert.False(pkg.Modified)
 

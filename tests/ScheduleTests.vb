@@ -52,6 +52,13 @@ Public Class ScheduleTests
         Assert.Equal(0L, pkg.Delete_MinorCycle(m1))
         Assert.Equal(0L, pkg.GetRow(TABLENAME.MINORCYCLE, m2)("Index"))
 
+        ' A new item takes the values of a matching item in a later minor cycle.
+        Dim later As Long = pkg.Add_MinorCycle(s1, "Later")
+        pkg.Add_TransmitItem(s1, later, "", "", "", -1, Source, Destination, 4, "A", "Odd")
+        pkg.Add_MILSTD1553TransmitValue(s1, Source, Destination, 4, "5678", receive)
+        Dim early As Long = pkg.Add_TransmitItem(s1, m2, "", "", "", -1, Source, Destination, 4, "A", "Odd")
+        Assert.Equal("5678", pkg.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, early)(0)("Value"))
+
         ' Deleting the active set makes the first one left active.
         Assert.Equal(0L, pkg.Delete_Set(s1))
         Assert.True(Active(TABLENAME.TIMINGSET, s2))
@@ -70,6 +77,13 @@ Public Class ScheduleTests
         Dim receive As Long = pkg.GetRows(TABLENAME.LABELDIRECEIVE, "ID_0 = " & dataItem & " AND SDI = '01'")(0)("ID")
         Assert.NotEqual(-1L, pkg.Add_ARINC429TransmitValue(s, Label, "01", "5", receive))
         Assert.Single(pkg.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, item))
+
+        ' A change of parity or SSM alone keeps the values and reaches the label's other items.
+        Dim other As Long = pkg.Add_TransmitItem(s, m, "", "01", "", Label, -1, -1, 0, "", "Odd")
+        Assert.Equal(0L, pkg.Update_TransmitItem(item, s, m, "", "01", "", Label, -1, -1, 0, "", "Even"))
+        Assert.Single(pkg.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, item))
+        Assert.Equal(0L, pkg.Update_TransmitItem(item, s, m, "", "01", "11", Label, -1, -1, 0, "", "Even"))
+        Assert.Equal({"11", "Even"}, {pkg.GetRow(TABLENAME.TRANSMITITEM, other)("SSM"), pkg.GetRow(TABLENAME.TRANSMITITEM, other)("Parity")})
         pkg.Clear_ARINC429TransmitValues(s, Label, "01")
         Assert.Empty(pkg.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, item))
 

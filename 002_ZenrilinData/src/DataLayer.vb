@@ -97,6 +97,7 @@ Friend Class DataLayer
         m_Name = Name
         m_DataSet = New DataSet(m_Name)
         m_DataSet.ReadXmlSchema(Zeusxsd)
+        Zeusxsd.Close()
         TableSchema(TABLENAME.PACKAGE).TableName = "Package"
         TableSchema(TABLENAME.ARINC429).TableName = "ARINC429"
         TableSchema(TABLENAME.MILSTD1553).TableName = "MILSTD1553"
@@ -218,8 +219,8 @@ schemaLoadError:
         Catch
             Save = False
         End Try
-        ' Commits pending changes so Modified reads False afterwards.
-        m_DataSet.AcceptChanges()
+        ' Commits pending changes once written, so Modified reads False afterwards.
+        If Save Then m_DataSet.AcceptChanges()
     End Function
 
     Public Function SaveEntity(ByVal Table As TABLENAME, ByVal FileName As String, ByVal ID As Long) As Boolean
@@ -315,7 +316,7 @@ schemaLoadError:
                     Exit For
                 End If
             Next
-            If Not rel Is Nothing Then
+            If Not rel Is Nothing AndAlso rel.Nested Then
                 ' Recursion passes the source row and the new row's ID. Grandchildren are
                 ' therefore read from the source and attached to the copy. Only the first nested
                 ' child relation is followed.
@@ -467,7 +468,7 @@ GetChildCountIDError:
         ' So GetParentage(LABEL,0) might return ARINC 429 > CHANNEL 0001 > LABEL 001.
         On Error GoTo GetParentageError
         Dim row As DataRow
-        Dim ParentageName As String
+        Dim ParentageName As String = ""
         Dim ItemName As String
 
         ' Load first row

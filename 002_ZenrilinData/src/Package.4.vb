@@ -42,7 +42,7 @@ Partial Public Class Package
         End If
 
         ' A change of flow forces the modify flag passed to ErrorCheck.
-        If Flow <> Row("Flow") Then ForceModify = True
+        If Not Row Is Nothing AndAlso Flow <> Row("Flow") Then ForceModify = True
 
         ' An Rx channel keeps no transmission definition, so any existing one is deleted and -1 is
         ' stored.
@@ -170,6 +170,9 @@ Partial Public Class Package
     Private Function Check_WordIndex(ByVal WordIndex As Long, ByVal MessageID As Long, ByVal DoubleWord As Boolean, Optional ByVal ID As Long = -1) As Boolean
         Dim Rows As DataRow() = m_DataAccess.GetChildRows(TABLENAME.MESSAGE, TABLENAME.WORD, MessageID, "")
         Dim DoubleWord1 As Boolean
+
+        ' Index 31 leaves no room for a double word's second half, whatever else the message holds.
+        If DoubleWord And WordIndex = 31 Then Return False
 
         If Not Rows Is Nothing Then
             For Each Row As DataRow In Rows

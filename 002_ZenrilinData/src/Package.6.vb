@@ -121,8 +121,8 @@ FoundA429Values:
 				TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, SetDataRow.Item("ID"), "")
 				For Each TransmitItemsRow In TransmitItemsRows
 					' A null source or destination on a row matches a -1 passed in, so items
-					' without one still pair up with each other.
-					If ((IsDBNull(TransmitItemsRow.Item("MsgSourceID")) And MsgSourceID = -1) Or (Not IsDBNull(TransmitItemsRow.Item("MsgSourceID")) AndAlso TransmitItemsRow.Item("MsgSourceID") = MsgSourceID)) And ((IsDBNull(TransmitItemsRow.Item("MsgDestinationID")) And MsgDestinationID = -1) Or (Not IsDBNull(TransmitItemsRow.Item("MsgDestinationID")) AndAlso TransmitItemsRow.Item("MsgDestinationID") = MsgDestinationID)) And TransmitItemsRow.Item("WordCount") = WordCount Then
+					' without one still pair up with each other. The new item itself is skipped.
+					If ((IsDBNull(TransmitItemsRow.Item("MsgSourceID")) And MsgSourceID = -1) Or (Not IsDBNull(TransmitItemsRow.Item("MsgSourceID")) AndAlso TransmitItemsRow.Item("MsgSourceID") = MsgSourceID)) And ((IsDBNull(TransmitItemsRow.Item("MsgDestinationID")) And MsgDestinationID = -1) Or (Not IsDBNull(TransmitItemsRow.Item("MsgDestinationID")) AndAlso TransmitItemsRow.Item("MsgDestinationID") = MsgDestinationID)) And TransmitItemsRow.Item("WordCount") = WordCount And TransmitItemsRow.Item("ID") <> Output Then
 
 						TransmitValuesRows = m_DataAccess.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, TransmitItemsRow.Item("ID"), "")
 						For Each TransmitValuesRow In TransmitValuesRows
@@ -218,7 +218,7 @@ FoundM1553Values:
                 Next
 FoundM1553Link:
             End If
-        ElseIf Not IsDBNull(SetRow.Item("LabelID")) AndAlso (LabelID <> SetRow.Item("LabelID") Or SDI <> SetRow.Item("SDI") Or Parity <> SetRow.Item("Parity")) Then
+        ElseIf Not IsDBNull(SetRow.Item("LabelID")) AndAlso (LabelID <> SetRow.Item("LabelID") Or SDI <> SetRow.Item("SDI") Or Parity <> SetRow.Item("Parity") Or SSM <> SetRow.Item("SSM")) Then
             Dim CompareTransmitItemsRows As DataRow()
             Dim TransmitItemsRows As DataRow()
             Dim TransmitValuesRows As DataRow()
@@ -226,29 +226,33 @@ FoundM1553Link:
             Dim TransmitItemsRow As DataRow
             Dim TransmitValuesRow As DataRow
 
-            ' Delete the existing transmit values and recreate them for this transmit item.
-            TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, ID, "")
-            For Each TransmitItemsRow In TransmitItemsRows
-                m_DataAccess.DeleteRow(TABLENAME.TRANSMITVALUE, TransmitItemsRow.Item("ID"))
-            Next
-
-            CompareTransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
-            For Each CompareTransmitItemsRow In CompareTransmitItemsRows
-                TransmitItemRow = CompareTransmitItemsRow
-                TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, TransmitItemRow.Item("ID"), "")
+            ' Values are only rebuilt when the label or SDI change; a change of SSM or parity
+            ' alone keeps them.
+            If LabelID <> SetRow.Item("LabelID") Or SDI <> SetRow.Item("SDI") Then
+                ' Delete the existing transmit values and recreate them for this transmit item.
+                TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, ID, "")
                 For Each TransmitItemsRow In TransmitItemsRows
-                    If (Not IsDBNull(TransmitItemsRow.Item("LabelID")) AndAlso TransmitItemsRow.Item("LabelID") = LabelID) And TransmitItemsRow.Item("SDI") = SDI Then
-
-                        'Found the link so update the transmit value pointer.
-                        TransmitValuesRows = m_DataAccess.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, TransmitItemsRow.Item("ID"), "")
-                        For Each TransmitValuesRow In TransmitValuesRows
-                            m_DataAccess.Add_TransmitValue(BUSTYPE.ARINC429, ID, TransmitValuesRow.Item("Value"), TransmitValuesRow.Item("LabelDIReceiveID"))
-                        Next
-                        GoTo FoundA429Link
-                    End If
+                    m_DataAccess.DeleteRow(TABLENAME.TRANSMITVALUE, TransmitItemsRow.Item("ID"))
                 Next
-            Next
+
+                CompareTransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
+                For Each CompareTransmitItemsRow In CompareTransmitItemsRows
+                    TransmitItemRow = CompareTransmitItemsRow
+                    TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, TransmitItemRow.Item("ID"), "")
+                    For Each TransmitItemsRow In TransmitItemsRows
+                        If (Not IsDBNull(TransmitItemsRow.Item("LabelID")) AndAlso TransmitItemsRow.Item("LabelID") = LabelID) And TransmitItemsRow.Item("SDI") = SDI Then
+
+                            'Found the link so update the transmit value pointer.
+                            TransmitValuesRows = m_DataAccess.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, TransmitItemsRow.Item("ID"), "")
+                            For Each TransmitValuesRow In TransmitValuesRows
+                                m_DataAccess.Add_TransmitValue(BUSTYPE.ARINC429, ID, TransmitValuesRow.Item("Value"), TransmitValuesRow.Item("LabelDIReceiveID"))
+                            Next
+                            GoTo FoundA429Link
+                        End If
+                    Next
+                Next
 FoundA429Link:
+            End If
 
             ' The SSM and parity are kept the same on every item of the set that shares this label
             ' and SDI.
@@ -259,7 +263,7 @@ FoundA429Link:
                     TransmitItemRow = CompareTransmitItemsRow
                     TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, TransmitItemRow.Item("ID"), "")
                     For Each TransmitItemsRow In TransmitItemsRows
-                        If TransmitItemsRow.Item("LabelID") = LabelID And TransmitItemsRow.Item("SDI") = SDI = True Then
+                        If Not IsDBNull(TransmitItemsRow.Item("LabelID")) AndAlso TransmitItemsRow.Item("LabelID") = LabelID And TransmitItemsRow.Item("SDI") = SDI = True Then
 
                             ' Now fill in the SSM as required.
                             m_DataAccess.UpdateSingleField(TABLENAME.TRANSMITITEM, "SSM", TransmitItemsRow.Item("ID"), SSM)
@@ -275,7 +279,7 @@ FoundA429Link:
                     TransmitItemRow = CompareTransmitItemsRow
                     TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, TransmitItemRow.Item("ID"), "")
                     For Each TransmitItemsRow In TransmitItemsRows
-                        If TransmitItemsRow.Item("LabelID") = LabelID And TransmitItemsRow.Item("SDI") = SDI = True Then
+                        If Not IsDBNull(TransmitItemsRow.Item("LabelID")) AndAlso TransmitItemsRow.Item("LabelID") = LabelID And TransmitItemsRow.Item("SDI") = SDI = True Then
 
                             ' Now fill in the Parity as required.
                             m_DataAccess.UpdateSingleField(TABLENAME.TRANSMITITEM, "Parity", TransmitItemsRow.Item("ID"), Parity)

@@ -265,7 +265,7 @@ Partial Public Class Package
                         rowTransmitValues = m_DataAccess.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, rowTransmitItem.Item("ID"), "")
                         'delete transmitval for item
                         For Each rowTransmitValue In rowTransmitValues
-                            m_DataAccess.DeleteRow(TABLENAME.TRANSMITVALUE, rowTransmitValue.Item("ID"))
+                            If m_DataAccess.DeleteRow(TABLENAME.TRANSMITVALUE, rowTransmitValue.Item("ID")) = -1 Then lngReturn = -1
                         Next rowTransmitValue
                     End If
                 End If
@@ -307,7 +307,7 @@ Partial Public Class Package
                     rowTransmitValues = m_DataAccess.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, rowTransmitItem.Item("ID"), "")
                     'delete transmitval for item
                     For Each rowTransmitValue In rowTransmitValues
-                        m_DataAccess.DeleteRow(TABLENAME.TRANSMITVALUE, rowTransmitValue.Item("ID"))
+                        If m_DataAccess.DeleteRow(TABLENAME.TRANSMITVALUE, rowTransmitValue.Item("ID")) = -1 Then lngReturn = -1
                     Next rowTransmitValue
                 End If
             Next rowTransmitItem
@@ -338,7 +338,7 @@ Partial Public Class Package
         'loop through each value
         For Each rowRTemTransmitValue In rowRTemTransmitValues
             'delete row
-            Me.m_DataAccess.DeleteRow(TABLENAME.RTEMTRANSMITVALUE, rowRTemTransmitValue.Item("ID"))
+            If Me.m_DataAccess.DeleteRow(TABLENAME.RTEMTRANSMITVALUE, rowRTemTransmitValue.Item("ID")) = -1 Then lngReturn = -1
         Next
 
         'error check

@@ -252,16 +252,18 @@ Error_Handler:
         'Update an existing package
 
         'Update primary data table
-        m_PackageID = m_DataAccess.Update_Package(m_PackageID, Name, Author, Company, Description, _
+        Dim Result As Long = m_DataAccess.Update_Package(m_PackageID, Name, Author, Company, Description, _
                       Password, HardwareID, Locked, ReadOnlyDef, Project)
 
         'Update cached variables
-        m_PackageName = Name
-        m_Locked = Locked
-        m_ReadOnly = ReadOnlyDef
+        If Result <> -1 Then
+            m_PackageName = Name
+            m_Locked = Locked
+            m_ReadOnly = ReadOnlyDef
+        End If
 
         'Check for errors
-        ErrorCheck(m_PackageID, DATAACCESSMETHOD.Update, "Package", m_PackageID)
+        ErrorCheck(Result, DATAACCESSMETHOD.Update, "Package", m_PackageID)
 
     End Sub
 
@@ -325,7 +327,7 @@ Error_Handler:
 
         'Get the Display Definition
         vItemResults = m_DataAccess.GetRows(TABLENAME.DISPLAYDEF)
-        If Not vItemResults Is Nothing Then
+        If Not vItemResults Is Nothing AndAlso vItemResults.Length > 0 Then
             ' The first display definition row is taken as the package's display definition.
             m_DisplayDefID = vItemResults(0)("ID")
         End If
@@ -340,9 +342,9 @@ Error_Handler:
         Load = Result
         Exit Function
 
-' Any exception returns False. Keys read before the failure stay cached, and no error text is set
-' here.
+' Any exception returns False with the error text set. Keys read before the failure stay cached.
 Error_Handler:
+        m_ErrorText = "Invalid or missing Package File (" & FileName & ")"
 
         Exit Function
 
@@ -500,44 +502,45 @@ Error_Handler:
         'Suspend events while the labels are added
         EventsEnabled = False
 
-        'Add the labels
-        vLabels = vRow.GetChildRows("Channel_Label")
-        ' vRow is reused as the label row, because the channel row is not needed after this point.
-        For Each vRow In vLabels
-            vLabelID = Add_Label(vNewID, vRow("Name"), vRow("Octal"), vRow("EquipID"), vRow("SDISpecified"), vRow("SSM"), vRow("Comment"), vRow("Name00"), vRow("Name01"), vRow("Name10"), vRow("Name11"), vRow("Logged"))
+        Try
+            'Add the labels
+            vLabels = vRow.GetChildRows("Channel_Label")
+            ' vRow is reused as the label row, because the channel row is not needed after this point.
+            For Each vRow In vLabels
+                vLabelID = Add_Label(vNewID, vRow("Name"), vRow("Octal"), vRow("EquipID"), vRow("SDISpecified"), vRow("SSM"), vRow("Comment"), vRow("Name00"), vRow("Name01"), vRow("Name10"), vRow("Name11"), vRow("Logged"))
 
-            'Add the label data items
-            vDataItems = vRow.GetChildRows("Label_LabelDataItem")
-            For Each vDataItemRow In vDataItems
-                'Find the receive row with no SDI
-                vReceives = vDataItemRow.GetChildRows("LabelDataItem_LabelDIReceive")
-                ' After this loop, vReceiveRow holds the receive row with an empty SDI. If no row
-                ' has an empty SDI, it holds the last row, and that row's InitialValue is used
-                ' below.
-                For Each vReceiveRow In vReceives
-                    If vReceiveRow("SDI") = "" Then
-                        Exit For
-                    End If
-                Next
+                'Add the label data items
+                vDataItems = vRow.GetChildRows("Label_LabelDataItem")
+                For Each vDataItemRow In vDataItems
+                    'Find the receive row with no SDI
+                    vReceives = vDataItemRow.GetChildRows("LabelDataItem_LabelDIReceive")
+                    ' After this loop, vReceiveRow holds the receive row with an empty SDI. If no row
+                    ' has an empty SDI, it holds the last row, and that row's InitialValue is used
+                    ' below.
+                    For Each vReceiveRow In vReceives
+                        If vReceiveRow("SDI") = "" Then
+                            Exit For
+                        End If
+                    Next
 
-                ' The data item takes its initial value from the receive row that has no SDI.
-                vDataItemID = Add_LabelDataItem(vLabelID, vDataItemRow("Name"), vDataItemRow("ConvType"), vDataItemRow("ConvForm"), vDataItemRow("MSBPos"), vDataItemRow("MSBWeight"), vDataItemRow("FieldLength"), vDataItemRow("Sign"), vDataItemRow("Units"), vReceiveRow("InitialValue"), vDataItemRow("Comment"), vDataItemRow("Precision"))
+                    ' The data item takes its initial value from the receive row that has no SDI.
+                    vDataItemID = Add_LabelDataItem(vLabelID, vDataItemRow("Name"), vDataItemRow("ConvType"), vDataItemRow("ConvForm"), vDataItemRow("MSBPos"), vDataItemRow("MSBWeight"), vDataItemRow("FieldLength"), vDataItemRow("Sign"), vDataItemRow("Units"), vReceiveRow("InitialValue"), vDataItemRow("Comment"), vDataItemRow("Precision"))
 
-                'Update the receive rows for each SDI
-                For Each vReceiveRow In vReceives
-                    If vReceiveRow("SDI") <> "" Then
-                        ' Takes the first existing receive row for this data item and SDI, then
-                        ' overwrites its initial value from the file.
-                        vReceiveID = GetRows(TABLENAME.LABELDIRECEIVE, "ID_0 = " & CStr(vDataItemID) & " AND SDI = '" & vReceiveRow("SDI") & "'")(0)("ID")
-                        Update_LabelDIReceive(vReceiveID, vDataItemID, vReceiveRow("SDI"), vReceiveRow("InitialValue"))
-                    End If
+                    'Update the receive rows for each SDI
+                    For Each vReceiveRow In vReceives
+                        If vReceiveRow("SDI") <> "" Then
+                            ' Takes the first existing receive row for this data item and SDI, then
+                            ' overwrites its initial value from the file.
+                            vReceiveID = GetRows(TABLENAME.LABELDIRECEIVE, "ID_0 = " & CStr(vDataItemID) & " AND SDI = '" & vReceiveRow("SDI") & "'")(0)("ID")
+                            Update_LabelDIReceive(vReceiveID, vDataItemID, vReceiveRow("SDI"), vReceiveRow("InitialValue"))
+                        End If
+                    Next
                 Next
             Next
-        Next
-
-        ' Events are turned back on only on this path. An exception in the loops above leaves them
-        ' disabled.
-        EventsEnabled = True
+        Finally
+            ' Events are turned back on whether or not the loops above complete.
+            EventsEnabled = True
+        End Try
 
         'Return the channel ID
         ID = vNewID
@@ -711,17 +714,21 @@ Error_Handler:
         ' until a row gives a non-empty Flow or there is no parent left.
         Do While Not vRow Is Nothing And vFlow = ""
             Try
-                ' Throws when this table has no Flow column or the value is DBNull. The catch then
-                ' steps to the parent table, keyed by this row's ID.
+                ' Throws when this table has no Flow column or the value is DBNull. With no Flow
+                ' read, the walk steps to the parent table, keyed by this row's ID.
                 vFlow = vRow("Flow")
             Catch
+            End Try
+            If vFlow = "" Then
+                ' The package row has no parent, so the walk ends there.
+                If vRow.Table.ParentRelations.Count = 0 Then Exit Do
                 Table = m_DataAccess.GetParent(Table)
                 ID = vRow("ID")
-            End Try
+            End If
             vRow = m_DataAccess.GetParentRow(Table, ID)
         Loop
 
-        ' Returns Nothing when no ancestor supplies a Flow.
+        ' Returns Nothing, or the empty Flow met, when no ancestor supplies a Flow.
         GetFlow = vFlow
 
     End Function
