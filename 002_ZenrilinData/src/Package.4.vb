@@ -185,12 +185,10 @@ Partial Public Class Package
                 ' A double word takes Index and Index + 1, so a clash is the same index, the slot
                 ' right after an existing double word, or, when adding a double word, the slot
                 ' just before an existing word. Example: an existing double word at 4 blocks 4 and
-                ' 5, and a new double word at 3 is refused because it would reach 4. Index 31
-                ' leaves no room for a second half.
+                ' 5, and a new double word at 3 is refused because it would reach 4.
                 If (Row.Item("Index") = WordIndex _
                     Or (DoubleWord1 And (Row.Item("Index") + 1) = WordIndex) _
-                    Or (DoubleWord = True And (WordIndex + 1) = Row.Item("Index")) _
-                    Or (DoubleWord And WordIndex = 31)) _
+                    Or (DoubleWord = True And (WordIndex + 1) = Row.Item("Index"))) _
                     And Row.Item("ID") <> ID Then _
                         Return False
             Next
