@@ -1,6 +1,3 @@
-Imports System.Environment
-
-
 Module [Global]
 
     Public frmMain As Main
