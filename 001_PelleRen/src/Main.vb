@@ -253,9 +253,9 @@ Public Class Main
         End With
 
         DiagnosticLog("Create Bus Controller Sets")
-        DiagnosticLog(" Source: RT" & CStr(CInt(cboSourceRT.SelectedItem)) & " SA" & CStr(CInt(cboSourceSA.SelectedItem)) & " WC" & CStr(CInt(Length)))
+        DiagnosticLog(" Source: RT" & CStr(CInt(cboSourceRT.SelectedItem)) & " SA" & CStr(CInt(cboSourceSA.SelectedItem)) & " WC" & CStr(Length))
         DiagnosticLog(" Destination: RT" & CStr(CInt(cboDestinationRT.SelectedItem)) & " SA" & CStr(CInt(cboDestinationSA.SelectedItem)))
-        DiagnosticLog(" Options: IMG" & CStr(CInt(CInt(txtIMG.Text))) & " MCP" & CStr(CInt(CInt(txtMinorCyclePeriod.Text))) & " PP" & CStr(CInt(CInt(txtPollingPeriod.Text))))
+        DiagnosticLog(" Options: IMG" & CStr(CInt(txtIMG.Text)) & " MCP" & CStr(CInt(txtMinorCyclePeriod.Text)) & " PP" & CStr(CInt(txtPollingPeriod.Text)))
 
     End Sub
 
