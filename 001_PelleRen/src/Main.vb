@@ -183,7 +183,7 @@ Public Class Main
 
     Private Sub CreateBusControllerSets()
 
-        Dim ActiveSet As Zenrilin_Hardware.M1553.BusController.[Set]
+        Dim NewSet As Zenrilin_Hardware.M1553.BusController.[Set]
         Dim SetTxItem As Zenrilin_Hardware.M1553.BusController.TransmitItem
 
         ' The selected item is the word count itself, "1" to "32", not an index.
@@ -217,32 +217,32 @@ Public Class Main
             ' Two identical sets are built so that one can be rewritten while the other runs.
             For n As Integer = 1 To 2
 
-                ActiveSet = .Sets.Add("Set " & n, 1)
+                NewSet = .Sets.Add("Set " & n, 1)
 
-                ActiveSet.IntermessageGap = CInt(txtIMG.Text)
-                ActiveSet.MinorCyclePeriod = CInt(txtMinorCyclePeriod.Text)
+                NewSet.IntermessageGap = CInt(txtIMG.Text)
+                NewSet.MinorCyclePeriod = CInt(txtMinorCyclePeriod.Text)
 
-                SetTxItem = ActiveSet.TransmitItems.Add(_SourceMessage, Nothing, Zenrilin_Hardware.PARITY.ODD, Length)
+                SetTxItem = NewSet.TransmitItems.Add(_SourceMessage, Nothing, Zenrilin_Hardware.PARITY.ODD, Length)
 
                 If cboSourceBus.Text = "Both" Then
-                    ActiveSet.MinorCycles(0).SequenceItems.Add(SetTxItem, Zenrilin_Hardware.M1553.BUS_HALF.A)
-                    ActiveSet.MinorCycles(0).SequenceItems.Add(SetTxItem, Zenrilin_Hardware.M1553.BUS_HALF.B)
+                    NewSet.MinorCycles(0).SequenceItems.Add(SetTxItem, Zenrilin_Hardware.M1553.BUS_HALF.A)
+                    NewSet.MinorCycles(0).SequenceItems.Add(SetTxItem, Zenrilin_Hardware.M1553.BUS_HALF.B)
                 Else
                     ' The bus index is passed straight through as the bus half, so the list order
                     ' A, B must match BUS_HALF; "Both" is handled above by adding the item once
                     ' per half.
-                    ActiveSet.MinorCycles(0).SequenceItems.Add(SetTxItem, cboSourceBus.SelectedIndex)
+                    NewSet.MinorCycles(0).SequenceItems.Add(SetTxItem, cboSourceBus.SelectedIndex)
                 End If
 
                 ' This item carries the destination receive message, and it is the copy target in
                 ' ForwardMessage; the item above carries the source transmit message.
-                SetTxItem = ActiveSet.TransmitItems.Add(Nothing, _DestinationMessage, Zenrilin_Hardware.PARITY.ODD, Length)
+                SetTxItem = NewSet.TransmitItems.Add(Nothing, _DestinationMessage, Zenrilin_Hardware.PARITY.ODD, Length)
 
                 If cboDestinationBus.Text = "Both" Then
-                    ActiveSet.MinorCycles(0).SequenceItems.Add(SetTxItem, Zenrilin_Hardware.M1553.BUS_HALF.A)
-                    ActiveSet.MinorCycles(0).SequenceItems.Add(SetTxItem, Zenrilin_Hardware.M1553.BUS_HALF.B)
+                    NewSet.MinorCycles(0).SequenceItems.Add(SetTxItem, Zenrilin_Hardware.M1553.BUS_HALF.A)
+                    NewSet.MinorCycles(0).SequenceItems.Add(SetTxItem, Zenrilin_Hardware.M1553.BUS_HALF.B)
                 Else
-                    ActiveSet.MinorCycles(0).SequenceItems.Add(SetTxItem, cboDestinationBus.SelectedIndex)
+                    NewSet.MinorCycles(0).SequenceItems.Add(SetTxItem, cboDestinationBus.SelectedIndex)
                 End If
 
             Next
