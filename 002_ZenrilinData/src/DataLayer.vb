@@ -1,7 +1,6 @@
 Option Explicit On
 Imports System.xml
 Imports System.Data
-Imports System.Runtime.InteropServices
 Imports System.IO
 
 ''' <summary>

@@ -1,6 +1,3 @@
-Imports System.Math
-Imports System.Net.Mail
-
 Partial Public Class Package
 
 #Region " Update Functions "

@@ -1,7 +1,5 @@
 Option Explicit On
 
-Imports System.Data.SqlTypes
-
 Partial Public Class Package
 
 #Region " Private Variables "

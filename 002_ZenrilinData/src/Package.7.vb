@@ -1,7 +1,3 @@
-Imports System.Data.OleDb
-Imports VB = Microsoft.VisualBasic
-
-
 Partial Public Class Package
 
 #Region " Class Constants and Variables "
