@@ -2,10 +2,6 @@ Option Explicit On
 
 Partial Public Class Package
 
-#Region " Private Variables "
-
-#End Region
-
 #Region " Public Methods "
 
     ''' <summary>

@@ -1,16 +1,5 @@
 Partial Public Class Package
 
-#Region " Declarations and Properties "
-
-#Region " Events "
-
-#End Region
-
-#Region " Member Variables "
-
-#End Region
-
-#End Region
 #Region " Channel Methods "
 
     ''' <summary>

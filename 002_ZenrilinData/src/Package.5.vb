@@ -1,13 +1,5 @@
 Partial Public Class Package
 
-#Region " Class Member Declarations "
-
-#End Region
-
-#Region " Class Event Declarations "
-
-#End Region
-
     Public Function Update_Message( _
     ByVal ID As Long, _
     ByVal RTID As Long, _

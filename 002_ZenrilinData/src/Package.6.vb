@@ -5,14 +5,6 @@ Imports Zenrilin_Data.Global
 
 Partial Public Class Package
 
-#Region "Member Variables"
-
-#End Region ' Member Variables
-
-#Region "Commands and Prototypes"
-#Region "Issue Commands"
-
-
 	Public Function Update_MinorCycle(ByVal ID As Int64, ByVal SetID As Int64, ByVal Name As String) As Int64
 		Dim Output As Int64
 
@@ -297,9 +289,4 @@ FoundA429Link:
         Return Output
 
     End Function
-
-#End Region ' Issue Commands
-
-
-#End Region ' Commands and Prototypes
 End Class

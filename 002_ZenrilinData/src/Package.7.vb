@@ -1,10 +1,5 @@
 Partial Public Class Package
 
-#Region " Class Constants and Variables "
-    'data access object
-    'error text
-#End Region
-
 #Region " Class Procedures "
     ''' <summary>
     ''' Builds the display name of a transmit item. 717 items get an indexed label text. Other items
