@@ -704,7 +704,7 @@ UpdateFieldError:
         row.Item("HardwareID") = HardwareID
         row.Item("Locked") = Locked
         row.Item("ReadOnly") = PkgReadOnly
-        row.Item("Version") = "1.6"
+        row.Item("Version") = XML_VERSION
         row.Item("Project") = Project
         dt.Rows.Add(row)
         Return CType(row.Item("ID"), Long)
