@@ -290,7 +290,6 @@ Error_Handler:
         'Get the package ID, name and Locked and ReadOnly status
         Dim Result As Boolean, vDefRow As DataRow
         vItemResults = m_DataAccess.GetRows(TABLENAME.PACKAGE)
-        ' Only the first ARINC 429 row is read.
         If Not vItemResults Is Nothing And Not vItemResults.Length = 0 Then
             ' Only the first package row is used. Name, Locked and ReadOnly stay as they were if
             ' the file has no package row.
@@ -302,6 +301,7 @@ Error_Handler:
 
         'Get the ARINC 429 module
         vItemResults = m_DataAccess.GetRows(TABLENAME.ARINC429)
+        ' Only the first ARINC 429 row is read.
         If Not vItemResults Is Nothing And Not vItemResults.Length = 0 Then
             m_ARINC429ID = vItemResults(0)("ID")
         End If
