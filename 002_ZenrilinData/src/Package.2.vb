@@ -56,19 +56,19 @@ Partial Public Class Package
                 Next
                 'Names of the Transmit Items associated with this RT's Messages depend on this RT's Name
                 For Each TempRow In m_DataAccess.GetChildRows(TABLENAME.RT, TABLENAME.MESSAGE, ID, "")
-                    For Each MessageRow As DataRow In m_DataAccess.GetRows(TABLENAME.TRANSMITITEM, CStr("MsgSourceID = " & TempRow("ID") & " OR MsgDestinationID = " & TempRow("ID")), "")
-                        If IsDBNull(MessageRow("MsgSourceID")) Then
+                    For Each TransmitItemRow As DataRow In m_DataAccess.GetRows(TABLENAME.TRANSMITITEM, "MsgSourceID = " & TempRow("ID") & " OR MsgDestinationID = " & TempRow("ID"), "")
+                        If IsDBNull(TransmitItemRow("MsgSourceID")) Then
                             SourceID = -1
                         Else
-                            SourceID = CLng(MessageRow("MsgSourceID"))
+                            SourceID = CLng(TransmitItemRow("MsgSourceID"))
                         End If
-                        If IsDBNull(MessageRow("MsgDestinationID")) Then
+                        If IsDBNull(TransmitItemRow("MsgDestinationID")) Then
                             DestID = -1
                         Else
-                            DestID = CLng(MessageRow("MsgDestinationID"))
+                            DestID = CLng(TransmitItemRow("MsgDestinationID"))
                         End If
 
-                        m_DataAccess.UpdateSingleField(TABLENAME.TRANSMITITEM, "Name", CLng(MessageRow("ID")), GetTransmitItemName(CLng(MessageRow("Index")), "", -1, SourceID, DestID, CInt(MessageRow("WordCount")), MODE_CODES.DYNAMIC_BUS_CONTROL))
+                        m_DataAccess.UpdateSingleField(TABLENAME.TRANSMITITEM, "Name", CLng(TransmitItemRow("ID")), GetTransmitItemName(CLng(TransmitItemRow("Index")), "", -1, SourceID, DestID, CInt(TransmitItemRow("WordCount")), MODE_CODES.DYNAMIC_BUS_CONTROL))
                     Next
                 Next
 
@@ -110,7 +110,7 @@ Partial Public Class Package
         Dim OldPageID As Long
         Dim NewSourceID As Long
         Dim NewDestID As Long
-        Dim NewMinorCycleID As Long
+        Dim NewSetID As Long
         Dim NewLabelID As Long
         Dim WordCount As Integer
         Dim DoubleWord As Boolean
@@ -190,7 +190,7 @@ Partial Public Class Package
 
                 'Get Values from this transmit item
                 TempRow = m_DataAccess.GetRow(TABLENAME.TRANSMITITEM, ID)
-                NewMinorCycleID = CLng(m_DataAccess.GetParentRow(TABLENAME.MINORCYCLE, NewParentID)("ID"))
+                NewSetID = CLng(m_DataAccess.GetParentRow(TABLENAME.MINORCYCLE, NewParentID)("ID"))
                 ' A label-based item is recreated with WordCount 0. Only message-based items carry
                 ' their WordCount over.
                 If IsDBNull(TempRow("LabelID")) Then
@@ -212,7 +212,7 @@ Partial Public Class Package
                 End If
 
                 'add transmit item in new parent
-                NewID = Add_TransmitItem(NewMinorCycleID, NewParentID, CStr(TempRow("Comment")), CStr(TempRow("SDI")), CStr(TempRow("SSM")), NewLabelID, NewSourceID, NewDestID, WordCount, CStr(TempRow("Bus")), CStr(TempRow("Parity")))
+                NewID = Add_TransmitItem(NewSetID, NewParentID, CStr(TempRow("Comment")), CStr(TempRow("SDI")), CStr(TempRow("SSM")), NewLabelID, NewSourceID, NewDestID, WordCount, CStr(TempRow("Bus")), CStr(TempRow("Parity")))
 
                 'Delete if successful else return -1 denoting failure
                 If NewID <> -1 Then
