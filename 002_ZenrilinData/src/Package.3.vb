@@ -156,7 +156,7 @@ Partial Public Class Package
             Case TABLENAME.TIMINGSET
                 ' The copied set is renamed with a "Copy of " prefix, so "Fast" becomes "Copy of
                 ' Fast".
-                CopyRow = Add_Set(NewParentID, CStr("Copy of " & tempRow("Name")), CDec(tempRow("Period")), False, CStr(tempRow("Comment")), CLng(tempRow("InterwordGap")), CStr(tempRow("Parity")))
+                CopyRow = Add_Set(NewParentID, "Copy of " & tempRow("Name"), CDec(tempRow("Period")), False, CStr(tempRow("Comment")), CLng(tempRow("InterwordGap")), CStr(tempRow("Parity")))
 
                 If CopyRow <> -1 Then
 
@@ -193,7 +193,7 @@ Partial Public Class Package
 
                 End If
             Case TABLENAME.TRANSMITITEM
-                Dim TransmitID As Int64
+                Dim SetID As Int64
                 Dim LabelID As Int64, MsgSourceID As Int64, MsgDestinationID As Int64
                 Dim Parity As String = "Odd"
 
@@ -228,11 +228,11 @@ Partial Public Class Package
                     Parity = CStr(tempRow("Parity"))
                 End If
 
-                ' NewParentID is the new minor cycle. Its parent row supplies the first ID that
-                ' Add_TransmitItem takes.
-                TransmitID = CLng(m_DataAccess.GetParentRow(TABLENAME.MINORCYCLE, NewParentID)("ID"))
+                ' NewParentID is the new minor cycle. Its parent row is the set that
+                ' Add_TransmitItem takes first.
+                SetID = CLng(m_DataAccess.GetParentRow(TABLENAME.MINORCYCLE, NewParentID)("ID"))
 
-                CopyRow = Add_TransmitItem(TransmitID, NewParentID, _
+                CopyRow = Add_TransmitItem(SetID, NewParentID, _
                             CStr(tempRow("Comment")), CStr(tempRow("SDI")), CStr(tempRow("SSM")), LabelID, _
                             MsgSourceID, MsgDestinationID, CInt(tempRow("WordCount")), CStr(tempRow("Bus")), Parity)
 
@@ -374,18 +374,18 @@ Partial Public Class Package
 #Region "ARINC429"
     Public Function Delete_ARINC429() As Object
 
-        Dim A717Row As DataRow
-        Dim A717Rows() As DataRow
+        Dim ChannelRow As DataRow
+        Dim ChannelRows() As DataRow
 
         'This will cascade delete
-        A717Rows = m_DataAccess.GetChildRows(TABLENAME.ARINC429, TABLENAME.CHANNEL, m_ARINC429ID, "")
+        ChannelRows = m_DataAccess.GetChildRows(TABLENAME.ARINC429, TABLENAME.CHANNEL, m_ARINC429ID, "")
 
-        If Not A717Rows Is Nothing Then
+        If Not ChannelRows Is Nothing Then
             ' Channels are deleted one by one through Delete_Channel before the ARINC429 row
             ' itself.
-            For Each A717Row In A717Rows
-                Delete_Channel(CLng(A717Row("ID")))
-            Next A717Row
+            For Each ChannelRow In ChannelRows
+                Delete_Channel(CLng(ChannelRow("ID")))
+            Next ChannelRow
         End If
 
         m_DataAccess.DeleteRow(TABLENAME.ARINC429, m_ARINC429ID)
