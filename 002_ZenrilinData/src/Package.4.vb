@@ -41,8 +41,8 @@ Partial Public Class Package
         ElseIf CurrentTransmissionDefID = -1 Then
             Dim Is717 As Boolean = False
 
-            Dim A717Row As DataRow = Me.GetARINC429
-            If Not IsDBNull(A717Row("IsA717")) AndAlso A717Row("IsA717") = True Then
+            Dim ARINC429Row As DataRow = Me.GetARINC429
+            If Not IsDBNull(ARINC429Row("IsA717")) AndAlso ARINC429Row("IsA717") = True Then
                 Is717 = True
             End If
 
@@ -111,35 +111,33 @@ Partial Public Class Package
         ' emulated RT.
         If RTNumber = 31 Then Return False
 
-        Dim Row, RTemRTRow, RTRow As DataRow
+        Dim RTemRTRow, RTRow As DataRow
         Dim Rows As DataRow() = m_DataAccess.GetChildRows(TABLENAME.TRANSMISSIONDEF, TABLENAME.RTEMRT, TransmissionDefID, "")
-        Dim RTNumber1 As Integer
+        Dim ExistingRTNumber As Integer
 
-        For Each Row In Rows
-            RTemRTRow = Row
+        For Each RTemRTRow In Rows
             ' Only other emulated RTs in the same transmission definition are compared, using the
             ' number of the RT each one refers to.
             If RTemRTRow("ID") <> RTemRTID Then
                 RTRow = m_DataAccess.GetRow(TABLENAME.RT, CLng(RTemRTRow("RTID")))
-                RTNumber1 = CInt(RTRow("RTNumber"))
-                If RTNumber1 = RTNumber Then Return False
+                ExistingRTNumber = CInt(RTRow("RTNumber"))
+                If ExistingRTNumber = RTNumber Then Return False
             End If
         Next
 
         Return True
     End Function
     Private Function Check_RTemSubaddress(ByVal RTemSetID As Long, ByVal Subaddress As Integer, Optional ByVal RTemTransmitItemID As Long = -1) As Boolean
-        Dim Row, RTemTransmitItemRow, MsgRow As DataRow
+        Dim RTemTransmitItemRow, MsgRow As DataRow
         Dim Rows As DataRow() = m_DataAccess.GetChildRows(TABLENAME.RTEMSET, TABLENAME.RTEMTRANSMITITEM, RTemSetID, "")
-        Dim SubAddress1 As Integer
+        Dim ExistingSubAddress As Integer
 
-        For Each Row In Rows
-            RTemTransmitItemRow = Row
+        For Each RTemTransmitItemRow In Rows
             ' Within one RTem set, each message subaddress may be used by only one transmit item.
             If RTemTransmitItemRow("ID") <> RTemTransmitItemID Then
                 MsgRow = m_DataAccess.GetRow(TABLENAME.MESSAGE, CLng(RTemTransmitItemRow("MsgID")))
-                SubAddress1 = CInt(MsgRow("SubAddress"))
-                If SubAddress1 = Subaddress Then Return False
+                ExistingSubAddress = CInt(MsgRow("SubAddress"))
+                If ExistingSubAddress = Subaddress Then Return False
             End If
         Next
 
@@ -158,7 +156,7 @@ Partial Public Class Package
     End Function
     Private Function Check_WordIndex(ByVal WordIndex As Long, ByVal MessageID As Long, ByVal DoubleWord As Boolean, Optional ByVal ID As Long = -1) As Boolean
         Dim Rows As DataRow() = m_DataAccess.GetChildRows(TABLENAME.MESSAGE, TABLENAME.WORD, MessageID, "")
-        Dim DoubleWord1 As Boolean
+        Dim ExistingDoubleWord As Boolean
 
         ' Index 31 leaves no room for a double word's second half, whatever else the message holds.
         If DoubleWord And WordIndex = 31 Then Return False
@@ -166,9 +164,9 @@ Partial Public Class Package
         If Not Rows Is Nothing Then
             For Each Row As DataRow In Rows
                 If IsDBNull(Row("DoubleWord")) = True Then
-                    DoubleWord1 = False
+                    ExistingDoubleWord = False
                 Else
-                    DoubleWord1 = CBool(Row("DoubleWord"))
+                    ExistingDoubleWord = CBool(Row("DoubleWord"))
                 End If
 
                 ' A double word takes Index and Index + 1, so a clash is the same index, the slot
@@ -176,7 +174,7 @@ Partial Public Class Package
                 ' just before an existing word. Example: an existing double word at 4 blocks 4 and
                 ' 5, and a new double word at 3 is refused because it would reach 4.
                 If (Row.Item("Index") = WordIndex _
-                    Or (DoubleWord1 And (Row.Item("Index") + 1) = WordIndex) _
+                    Or (ExistingDoubleWord And (Row.Item("Index") + 1) = WordIndex) _
                     Or (DoubleWord = True And (WordIndex + 1) = Row.Item("Index"))) _
                     And Row.Item("ID") <> ID Then _
                         Return False
@@ -240,16 +238,15 @@ Partial Public Class Package
     Public Function Update_Label(ByVal ID As Long, ByVal ChannelID As Long, ByVal Name As String, ByVal Octal As String, ByVal EquipID As Long, ByVal SDISpecified As Boolean, ByVal SSM As String, ByVal Comment As String, ByVal Name00 As String, ByVal Name01 As String, ByVal Name10 As String, ByVal Name11 As String, ByVal Logged As Boolean) As Long
         Dim Row, LabelDIReceiveRow, LabelDataItemRow As DataRow
         Dim LabelDataItemRows, LabelDIReceiveRows As DataRow()
-        ' tif_Rows is the force-modify flag given to ErrorCheck. DI_Rows records that receive rows
-        ' were added or removed.
-        Dim tif_Rows As Boolean = False
+        ' ReceiveRowsChanged records that receive rows were added or removed.
+        Dim ForceModify As Boolean = False
 
         If Me.Check_LabelOctal(ChannelID, Octal, ID) = False Then
             m_ErrorText = "Updating this Label's Octal value would cause duplicate Label definitions (" & Octal & "). This Label will not be updated."
             Return -1
         End If
 
-        Dim DI_Rows As Boolean = False
+        Dim ReceiveRowsChanged As Boolean = False
         LabelDataItemRows = m_DataAccess.GetChildRows(TABLENAME.LABEL, TABLENAME.LABELDATAITEM, ID, "")
 
         ' With SDI specified, a data item that has only its single receive row gets four more, one
@@ -264,8 +261,8 @@ Partial Public Class Package
                         m_DataAccess.Add_LabelDIReceive(CLng(LabelDataItemRow("ID")), "01", "")
                         m_DataAccess.Add_LabelDIReceive(CLng(LabelDataItemRow("ID")), "10", "")
                         m_DataAccess.Add_LabelDIReceive(CLng(LabelDataItemRow("ID")), "11", "")
-                        DI_Rows = True
-                        tif_Rows = True
+                        ReceiveRowsChanged = True
+                        ForceModify = True
                     Next
                 End If
             Next
@@ -275,8 +272,8 @@ Partial Public Class Package
                 For Each LabelDIReceiveRow In LabelDIReceiveRows
                     If LabelDIReceiveRow("SDI") <> "" Then
                         m_DataAccess.DeleteRow(TABLENAME.LABELDIRECEIVE, CLng(LabelDIReceiveRow("ID")))
-                        DI_Rows = True
-                        tif_Rows = True
+                        ReceiveRowsChanged = True
+                        ForceModify = True
                     End If
                 Next
             Next
@@ -284,9 +281,9 @@ Partial Public Class Package
 
         ' A change to any SDI name alone still forces a modify notification, even when no receive
         ' rows changed.
-        If Not DI_Rows Then
+        If Not ReceiveRowsChanged Then
             Row = m_DataAccess.GetRow(TABLENAME.LABEL, ID)
-            If Name00 <> Row("Name00") Or Name01 <> Row("Name01") Or Name10 <> Row("Name10") Or Name11 <> Row("Name11") Then tif_Rows = True
+            If Name00 <> Row("Name00") Or Name01 <> Row("Name01") Or Name10 <> Row("Name10") Or Name11 <> Row("Name11") Then ForceModify = True
         End If
 
         Dim NewID As Long = m_DataAccess.Update_Label(ID, ChannelID, Name, Octal, EquipID, SDISpecified, SSM, Comment, Name00, Name01, Name10, Name11, Logged)
@@ -295,14 +292,14 @@ Partial Public Class Package
         For Each Row In Rows
             ' When receive rows were added or removed, transmit items using this label are
             ' deleted. Otherwise only their names are rebuilt from the updated label.
-            If DI_Rows Then
+            If ReceiveRowsChanged Then
                 Me.Delete_TransmitItem(CLng(Row("ID")))
             Else
                 m_DataAccess.UpdateSingleField(TABLENAME.TRANSMITITEM, "Name", Row("ID"), Me.GetTransmitItemName(CLng(Row("Index")), CStr(Row("SDI")), ID, -1, -1, 0, MODE_CODES.DYNAMIC_BUS_CONTROL))
             End If
         Next
 
-        Me.ErrorCheck(NewID, DATAACCESSMETHOD.Update, "Label", ID, tif_Rows, -1)
+        Me.ErrorCheck(NewID, DATAACCESSMETHOD.Update, "Label", ID, ForceModify, -1)
 
         Return NewID
     End Function
@@ -377,9 +374,9 @@ Partial Public Class Package
         Return NewID
     End Function
     Public Function Update_RT(ByVal ID As Long, ByVal Name As String, ByVal Comment As String, ByVal RTNumber As Integer) As Long
-        Dim Row, RTemRTRow, MsgRow, TransmitItemRow As DataRow
+        Dim RTemRTRow, MsgRow, TransmitItemRow As DataRow
         Dim Rows, MsgRows, TransmitItemRows As DataRow()
-        Dim S1ID, S2ID As Long
+        Dim SourceID, DestID As Long
 
         If Me.Check_RTNumber(RTNumber, ID) = False Then
             m_ErrorText = "Updating this RT would cause a duplication in the RT Numbers defined (" & RTNumber & "). This RT will not be modified."
@@ -390,8 +387,7 @@ Partial Public Class Package
 
         'Update the RTemRT Descriptions.
         Rows = m_DataAccess.GetRows(TABLENAME.RTEMRT, "RTID = " & ID, "")
-        For Each Row In Rows
-            RTemRTRow = Row
+        For Each RTemRTRow In Rows
 
             ' Renumbering to 31 removes this RT's emulated RTs, which matches Check_RTemRTNumber
             ' refusing 31. Otherwise they take the RT's new name.
@@ -410,18 +406,18 @@ Partial Public Class Package
             TransmitItemRows = m_DataAccess.GetRows(TABLENAME.TRANSMITITEM, "MsgSourceID = " & MsgRow("ID") & " OR MsgDestinationID = " & MsgRow("ID"), "")
             For Each TransmitItemRow In TransmitItemRows
                 If IsDBNull(TransmitItemRow("MsgSourceID")) = True Then
-                    S1ID = -1
+                    SourceID = -1
                 Else
-                    S1ID = CType(TransmitItemRow("MsgSourceID"), Long)
+                    SourceID = CType(TransmitItemRow("MsgSourceID"), Long)
                 End If
 
                 If IsDBNull(TransmitItemRow("MsgDestinationID")) = True Then
-                    S2ID = -1
+                    DestID = -1
                 Else
-                    S2ID = CType(TransmitItemRow("MsgDestinationID"), Long)
+                    DestID = CType(TransmitItemRow("MsgDestinationID"), Long)
                 End If
 
-                m_DataAccess.UpdateSingleField(TABLENAME.TRANSMITITEM, "Name", TransmitItemRow("ID"), Me.GetTransmitItemName(CLng(TransmitItemRow("Index")), "", -1, S1ID, S2ID, CInt(TransmitItemRow("WordCount")), MODE_CODES.DYNAMIC_BUS_CONTROL))
+                m_DataAccess.UpdateSingleField(TABLENAME.TRANSMITITEM, "Name", TransmitItemRow("ID"), Me.GetTransmitItemName(CLng(TransmitItemRow("Index")), "", -1, SourceID, DestID, CInt(TransmitItemRow("WordCount")), MODE_CODES.DYNAMIC_BUS_CONTROL))
             Next
         Next
 
