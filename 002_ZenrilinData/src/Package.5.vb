@@ -9,10 +9,10 @@ Partial Public Class Package
     ByVal SubAddress As Integer, _
     ByVal Logged As Boolean) As Long
 
-        Dim TrueNo As Long, SampleID As Long, _
+        Dim DestID As Long, SourceID As Long, _
         WordDeleted As Boolean, _
-        MessageRow, WordRow, RTemRow As DataRow, _
-        AllMessages() As DataRow, _
+        TransmitItemRow, WordRow, RTemRow As DataRow, _
+        TransmitItemRows() As DataRow, _
         rtn As Long, Item As Integer, MsgFlow As String
 
         WordDeleted = False
@@ -67,29 +67,29 @@ Partial Public Class Package
 
         Next
 
-        AllMessages = m_DataAccess.GetRows([Global].TABLENAME.TRANSMITITEM, "MsgSourceID = " & ID & " OR MsgDestinationID = " & ID, "")
+        TransmitItemRows = m_DataAccess.GetRows([Global].TABLENAME.TRANSMITITEM, "MsgSourceID = " & ID & " OR MsgDestinationID = " & ID, "")
 
-        For Item = 0 To AllMessages.Length - 1
+        For Item = 0 To TransmitItemRows.Length - 1
             'Need to change all transmititems descriptions to include this name,
             'So fix up next text string to include correct name.
 
-            MessageRow = AllMessages(Item)
+            TransmitItemRow = TransmitItemRows(Item)
 
             ' A null source or destination is passed on as -1 when the name is rebuilt.
-            If IsDBNull(MessageRow("MsgSourceID")) Then
+            If IsDBNull(TransmitItemRow("MsgSourceID")) Then
 
-                SampleID = -1
+                SourceID = -1
             Else
-                SampleID = MessageRow("MsgSourceID")
+                SourceID = TransmitItemRow("MsgSourceID")
             End If
 
-            If IsDBNull(MessageRow("MsgDestinationID")) Then
-                TrueNo = -1
+            If IsDBNull(TransmitItemRow("MsgDestinationID")) Then
+                DestID = -1
             Else
-                TrueNo = MessageRow("MsgDestinationID")
+                DestID = TransmitItemRow("MsgDestinationID")
             End If
 
-            m_DataAccess.UpdateSingleField([Global].TABLENAME.TRANSMITITEM, "Name", MessageRow("ID"), GetTransmitItemName(MessageRow("Index"), "", -1, SampleID, TrueNo, MessageRow("WordCount"), [Global].MODE_CODES.DYNAMIC_BUS_CONTROL))
+            m_DataAccess.UpdateSingleField([Global].TABLENAME.TRANSMITITEM, "Name", TransmitItemRow("ID"), GetTransmitItemName(TransmitItemRow("Index"), "", -1, SourceID, DestID, TransmitItemRow("WordCount"), [Global].MODE_CODES.DYNAMIC_BUS_CONTROL))
 
         Next Item
 
@@ -100,7 +100,7 @@ Partial Public Class Package
     End Function
     Public Function Delete_Message(ByVal ID As Long) As Long
 
-        Dim row, MessageRow As DataRow, rtn As Long
+        Dim row, RTemTransmitItemRow As DataRow, rtn As Long
 
         ' delete all transmit items associated with this message
         For Each row In m_DataAccess.GetRows([Global].TABLENAME.TRANSMITITEM, "MsgSourceID = " & ID & " OR " & "MsgDestinationID = " & ID, "")
@@ -109,9 +109,9 @@ Partial Public Class Package
 
         Next
 
-        For Each MessageRow In m_DataAccess.GetRows([Global].TABLENAME.RTEMTRANSMITITEM, "MsgID = " & ID, "")
+        For Each RTemTransmitItemRow In m_DataAccess.GetRows([Global].TABLENAME.RTEMTRANSMITITEM, "MsgID = " & ID, "")
 
-            Delete_RTemTransmitItem(MessageRow("ID"))
+            Delete_RTemTransmitItem(RTemTransmitItemRow("ID"))
 
         Next
 
@@ -224,7 +224,7 @@ Partial Public Class Package
     ByVal Comment As String, _
     ByVal Precision As Integer) As Long
 
-        Dim rtn, LabelDataItemID As Long, SDISpecified, LabelDataItemDeleted As Boolean
+        Dim rtn, LabelDataItemID As Long, SDISpecified, ForceModify As Boolean
 
         ' Allows at most 21 data items per label. On this path rtn is -1 and nothing is written.
         If m_DataAccess.GetChildRowCount([Global].TABLENAME.LABEL, [Global].TABLENAME.LABELDATAITEM, LabelID) < 21 Then
@@ -245,8 +245,7 @@ Partial Public Class Package
                 m_DataAccess.Add_LabelDIReceive(LabelDataItemID, "10", InitialValue)
                 m_DataAccess.Add_LabelDIReceive(LabelDataItemID, "11", InitialValue)
 
-                ' Despite its name, this flag is set here because child receive rows were added.
-                LabelDataItemDeleted = True
+                ForceModify = True
 
             End If
 
@@ -258,7 +257,7 @@ Partial Public Class Package
 
         End If
 
-        ErrorCheck(rtn, DATAACCESSMETHOD.Add, "LabelDataItem", rtn, LabelDataItemDeleted, -1)
+        ErrorCheck(rtn, DATAACCESSMETHOD.Add, "LabelDataItem", rtn, ForceModify, -1)
 
         Return rtn
 
@@ -278,9 +277,9 @@ Partial Public Class Package
     ByVal Comment As String, _
     ByVal Precision As Integer) As Long
 
-        Dim SDISpecified, LabelDataItemDeleted As Boolean, SDI As Long, LabelDIReceiveRow As DataRow, LabelDIReceiveRows() As DataRow, rtn As Long
+        Dim SDISpecified, ForceModify As Boolean, BaseReceiveID As Long, LabelDIReceiveRow As DataRow, LabelDIReceiveRows() As DataRow, rtn As Long
 
-        LabelDataItemDeleted = False
+        ForceModify = False
         SDISpecified = m_DataAccess.GetRow([Global].TABLENAME.LABEL, LabelID)("SDISpecified")
 
         LabelDIReceiveRows = m_DataAccess.GetChildRows([Global].TABLENAME.LABELDATAITEM, [Global].TABLENAME.LABELDIRECEIVE, ID, "")
@@ -288,10 +287,10 @@ Partial Public Class Package
         For Each LabelDIReceiveRow In LabelDIReceiveRows
 
             ' The receive row with an empty SDI is the base row. Its row ID is kept so that
-            ' InitialValue can be written to it below. If no base row exists, SDI stays 0.
+            ' InitialValue can be written to it below. If no base row exists, BaseReceiveID stays 0.
             If LabelDIReceiveRow("SDI") = "" Then
 
-                SDI = LabelDIReceiveRow("ID")
+                BaseReceiveID = LabelDIReceiveRow("ID")
 
             Else
 
@@ -301,7 +300,7 @@ Partial Public Class Package
 
                     m_DataAccess.DeleteRow([Global].TABLENAME.LABELDIRECEIVE, LabelDIReceiveRow("ID"))
 
-                    LabelDataItemDeleted = True
+                    ForceModify = True
 
                 End If
             End If
@@ -316,16 +315,16 @@ Partial Public Class Package
             m_DataAccess.Add_LabelDIReceive(ID, "10", InitialValue)
             m_DataAccess.Add_LabelDIReceive(ID, "11", InitialValue)
 
-            LabelDataItemDeleted = True
+            ForceModify = True
 
         End If
 
         ' Only the base row receives the new InitialValue.
-        m_DataAccess.Update_LabelDIReceive(SDI, ID, "", InitialValue)
+        m_DataAccess.Update_LabelDIReceive(BaseReceiveID, ID, "", InitialValue)
 
         rtn = m_DataAccess.Update_LabelDataItem(ID, LabelID, Name, ConvType, ConvForm, MSBPos, MSBWeight, FieldLength, Sign, Units, Comment, Precision)
 
-        ErrorCheck(rtn, DATAACCESSMETHOD.Update, "LabelDataItem", ID, LabelDataItemDeleted, -1)
+        ErrorCheck(rtn, DATAACCESSMETHOD.Update, "LabelDataItem", ID, ForceModify, -1)
 
         Return rtn
 
@@ -501,25 +500,25 @@ Partial Public Class Package
     End Function
     Public Function Delete_PageGroup(ByVal ID As Long) As Long
 
-        Dim ChildRows() As DataRow, DataRow As DataRow, rtn, LRID As Long
+        Dim ChildRows() As DataRow, PageRow As DataRow, rtn, ParentID As Long
 
         'find which DisplayDef
-        LRID = m_DataAccess.GetParentRow([Global].TABLENAME.PAGEGROUP, ID)("ID")
+        ParentID = m_DataAccess.GetParentRow([Global].TABLENAME.PAGEGROUP, ID)("ID")
 
         ' Each page is removed through Delete_Page, which re-indexes the remaining pages on every
         ' call.
         ChildRows = m_DataAccess.GetChildRows([Global].TABLENAME.PAGEGROUP, [Global].TABLENAME.PAGE, ID, "")
 
-        For Each DataRow In ChildRows
+        For Each PageRow In ChildRows
 
-            Delete_Page(DataRow("ID"))
+            Delete_Page(PageRow("ID"))
 
         Next
 
         rtn = m_DataAccess.DeleteRow([Global].TABLENAME.PAGEGROUP, ID)
 
         ' reindex all page groups
-        m_DataAccess.ReIndex([Global].TABLENAME.PAGEGROUP, LRID)
+        m_DataAccess.ReIndex([Global].TABLENAME.PAGEGROUP, ParentID)
 
         ' -1 is passed as the ID because the row no longer exists.
         ErrorCheck(rtn, DATAACCESSMETHOD.Delete, "PageGroup", -1, False, -1)
@@ -566,17 +565,16 @@ Partial Public Class Package
     End Function
     Public Function Delete_Page(ByVal ID As Long) As Long
 
-        Dim ParentDisplayDef As DataRow, rtn, LRID As Long
+        Dim ParentPageGroup As DataRow, rtn, ParentID As Long
 
-        ParentDisplayDef = m_DataAccess.GetParentRow([Global].TABLENAME.PAGE, ID)
+        ParentPageGroup = m_DataAccess.GetParentRow([Global].TABLENAME.PAGE, ID)
 
-        ' Despite the variable's name, this is the ID of the page's parent row, which is used to
-        ' re-index its sibling pages.
-        LRID = ParentDisplayDef("ID")
+        ' The page's parent row ID is used to re-index its sibling pages.
+        ParentID = ParentPageGroup("ID")
 
         rtn = m_DataAccess.DeleteRow([Global].TABLENAME.PAGE, ID)
 
-        m_DataAccess.ReIndex([Global].TABLENAME.PAGE, LRID)
+        m_DataAccess.ReIndex([Global].TABLENAME.PAGE, ParentID)
 
         ErrorCheck(rtn, DATAACCESSMETHOD.Delete, "Page", ID, False, -1)
 
@@ -655,18 +653,18 @@ Partial Public Class Package
     End Function
     Public Function Delete_PageItem(ByVal ID As Long) As Long
 
-        Dim ParentPage As DataRow, rtn, LRID As Long
+        Dim ParentPage As DataRow, rtn, ParentID As Long
 
         ParentPage = m_DataAccess.GetParentRow([Global].TABLENAME.PAGEITEM, ID)
 
-        LRID = ParentPage("ID")
+        ParentID = ParentPage("ID")
 
         rtn = m_DataAccess.DeleteRow([Global].TABLENAME.PAGEITEM, ID)
 
         'now re-index all other page items
-        m_DataAccess.ReIndex([Global].TABLENAME.PAGEITEM, LRID)
+        m_DataAccess.ReIndex([Global].TABLENAME.PAGEITEM, ParentID)
 
-        ErrorCheck(rtn, DATAACCESSMETHOD.Delete, "PageItem", ID, False, LRID)
+        ErrorCheck(rtn, DATAACCESSMETHOD.Delete, "PageItem", ID, False, ParentID)
 
         Return rtn
 
@@ -680,8 +678,8 @@ Partial Public Class Package
     ByVal InterwordGap As Long, _
     ByVal Parity As String) As Long
 
-        Dim SetID, MinorID, LabelDataItemID, TransmitDefID As Long, index As Integer
-        Dim SetDeleted As Boolean = False, _
+        Dim SetID, MinorID, LabelID, ChannelID As Long, index As Integer
+        Dim ForceModify As Boolean = False, _
         i As Integer, _
         LabelRows() As DataRow
 
@@ -708,19 +706,19 @@ Partial Public Class Package
         If IsA717() Then
 
             ' find the first item TO BE transmitted
-            Dim HOLEN_Label As Long = -1
+            Dim Label001ID As Long = -1
 
-            ' determine TransmitDefID of this transmission def
+            ' determine the channel of this transmission def
             LabelRows = m_DataAccess.GetRows([Global].TABLENAME.CHANNEL, "TransmissionDefID = " & TransmissionDefID, "")
-            ' If no channel row exists, TransmitDefID keeps its default of 0, and every label
+            ' If no channel row exists, ChannelID keeps its default of 0, and every label
             ' lookup below runs against ID_0 = 0.
             If LabelRows.Length > 0 Then
 
-                TransmitDefID = LabelRows(0)("ID")
+                ChannelID = LabelRows(0)("ID")
 
-                LabelRows = m_DataAccess.GetRows([Global].TABLENAME.LABEL, "ID_0 = " & TransmitDefID & " AND Octal = '001'", "")
+                LabelRows = m_DataAccess.GetRows([Global].TABLENAME.LABEL, "ID_0 = " & ChannelID & " AND Octal = '001'", "")
                 If LabelRows.Length > 0 Then
-                    HOLEN_Label = LabelRows(0)("ID")
+                    Label001ID = LabelRows(0)("ID")
                 End If
 
             End If
@@ -735,27 +733,27 @@ Partial Public Class Package
                 MinorID = Add_MinorCycle(SetID, "Sub Frame " & i + 1)
                 For j As Integer = 0 To 63
 
-                    ' does a label data item exist
-                    LabelRows = m_DataAccess.GetRows([Global].TABLENAME.LABEL, "ID_0 = " & TransmitDefID & " AND Octal = '" & Format(j + (i * 64), "000") & "'", "")
+                    ' does a label exist
+                    LabelRows = m_DataAccess.GetRows([Global].TABLENAME.LABEL, "ID_0 = " & ChannelID & " AND Octal = '" & Format(j + (i * 64), "000") & "'", "")
                     If LabelRows.Length > 0 Then
-                        LabelDataItemID = LabelRows(0)("ID")
+                        LabelID = LabelRows(0)("ID")
                     Else
                         ' A slot with no matching label falls back to the label whose Octal is
                         ' '001'. If that label does not exist either, the slot gets -1.
-                        LabelDataItemID = HOLEN_Label
+                        LabelID = Label001ID
                     End If
 
-                    Add_TransmitItem(SetID, MinorID, "", "", "", LabelDataItemID, -1, -1, 0, "", "Odd")
+                    Add_TransmitItem(SetID, MinorID, "", "", "", LabelID, -1, -1, 0, "", "Odd")
 
                 Next j
             Next i
             m_EventsEnabled = True
-            ' Set to True because child rows were created here, even though nothing was deleted.
-            SetDeleted = True
+            ' Child rows were created here.
+            ForceModify = True
 
         End If
 
-        ErrorCheck(SetID, DATAACCESSMETHOD.Add, "Set", SetID, SetDeleted, -1)
+        ErrorCheck(SetID, DATAACCESSMETHOD.Add, "Set", SetID, ForceModify, -1)
 
         Return SetID
 
