@@ -57,16 +57,15 @@ Partial Public Class Package
 		Output = m_DataAccess.Add_TransmitItem(MinorCycleID, GetTransmitItemName(Index, SDI, LabelID, MsgSourceID, MsgDestinationID, WordCount, ModeCode), SDI, SSM, LabelID, MsgSourceID, MsgDestinationID, WordCount, Bus, Index, Comment, Parity)
 
 		If LabelID <> -1 Then
-			Dim CompareTransmitItemsRows As DataRow()
+			Dim MinorCycleRows As DataRow()
 			Dim TransmitItemsRows As DataRow()
 			Dim TransmitValuesRows As DataRow()
-			Dim CompareTransmitItemsRow As DataRow
+			Dim MinorCycleRow As DataRow
 			Dim TransmitItemsRow As DataRow
 			Dim TransmitValuesRow As DataRow
-			CompareTransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
-			For Each CompareTransmitItemsRow In CompareTransmitItemsRows
-				SetDataRow = CompareTransmitItemsRow
-				TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, SetDataRow.Item("ID"), "")
+			MinorCycleRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
+			For Each MinorCycleRow In MinorCycleRows
+				TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, MinorCycleRow.Item("ID"), "")
 				For Each TransmitItemsRow In TransmitItemsRows
 					' The new item is skipped so that its values are copied from an existing item
 					' with the same label and SDI. Only the first such item is used, and the GoTo
@@ -83,10 +82,9 @@ Partial Public Class Package
 			Next
 FoundA429Values:
 
-			CompareTransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
-			For Each CompareTransmitItemsRow In CompareTransmitItemsRows
-				SetDataRow = CompareTransmitItemsRow
-				TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, SetDataRow.Item("ID"), "")
+			MinorCycleRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
+			For Each MinorCycleRow In MinorCycleRows
+				TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, MinorCycleRow.Item("ID"), "")
 				For Each TransmitItemsRow In TransmitItemsRows
 					' Every item in the set with this label and SDI, the new one included, gets
 					' the same SSM and parity.
@@ -101,16 +99,15 @@ FoundA429Values:
 		End If
 
 		If MsgSourceID <> -1 Or MsgDestinationID <> -1 Then
-			Dim CompareTransmitItemsRows As DataRow()
+			Dim MinorCycleRows As DataRow()
 			Dim TransmitItemsRows As DataRow()
 			Dim TransmitValuesRows As DataRow()
-			Dim CompareTransmitItemsRow As DataRow
+			Dim MinorCycleRow As DataRow
 			Dim TransmitItemsRow As DataRow
 			Dim TransmitValuesRow As DataRow
-			CompareTransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
-			For Each CompareTransmitItemsRow In CompareTransmitItemsRows
-				SetDataRow = CompareTransmitItemsRow
-				TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, SetDataRow.Item("ID"), "")
+			MinorCycleRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
+			For Each MinorCycleRow In MinorCycleRows
+				TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, MinorCycleRow.Item("ID"), "")
 				For Each TransmitItemsRow In TransmitItemsRows
 					' A null source or destination on a row matches a -1 passed in, so items
 					' without one still pair up with each other. The new item itself is skipped.
@@ -142,16 +139,15 @@ FoundM1553Values:
 		Dim CurrentMsgSourceID, CurrentMsgDestinationID As Int64
 
 		Dim ModeCode As MODE_CODES = WordCount
-		Dim TransmitItemRow As DataRow
-        Dim SetRow As DataRow = m_DataAccess.GetRow(TABLENAME.TRANSMITITEM, ID)
+        Dim TransmitItemRow As DataRow = m_DataAccess.GetRow(TABLENAME.TRANSMITITEM, ID)
 
-        ' SetRow is the stored transmit item. A null LabelID means it has no A429 label, so this
-        ' branch handles the 1553 fields.
-        If IsDBNull(SetRow.Item("LabelID")) And Not IsA717() Then
-            Dim CompareTransmitItemsRows As DataRow()
+        ' A null LabelID on the stored item means it has no A429 label, so this branch handles
+        ' the 1553 fields.
+        If IsDBNull(TransmitItemRow.Item("LabelID")) And Not IsA717() Then
+            Dim MinorCycleRows As DataRow()
             Dim TransmitItemsRows As DataRow()
             Dim TransmitValuesRows As DataRow()
-            Dim CompareTransmitItemsRow As DataRow
+            Dim MinorCycleRow As DataRow
             Dim TransmitItemsRow As DataRow
             Dim TransmitValuesRow As DataRow
             Dim SetDataRow As DataRow
@@ -160,15 +156,15 @@ FoundM1553Values:
 
             ' A null source or destination is turned into -1 so that the current time is worked
             ' out with the same convention the parameters use.
-            If IsDBNull(SetRow.Item("MsgSourceID")) Then
+            If IsDBNull(TransmitItemRow.Item("MsgSourceID")) Then
                 CurrentMsgSourceID = -1
             Else
-                CurrentMsgSourceID = SetRow.Item("MsgSourceID")
+                CurrentMsgSourceID = TransmitItemRow.Item("MsgSourceID")
             End If
-            If IsDBNull(SetRow.Item("MsgDestinationID")) Then
+            If IsDBNull(TransmitItemRow.Item("MsgDestinationID")) Then
                 CurrentMsgDestinationID = -1
             Else
-                CurrentMsgDestinationID = SetRow.Item("MsgDestinationID")
+                CurrentMsgDestinationID = TransmitItemRow.Item("MsgDestinationID")
             End If
 
             ' The item's current time is taken out of the cycle's used time before the new time is
@@ -176,7 +172,7 @@ FoundM1553Values:
             ' used of which 500 is this item, and a new time of 1200, 9500 - 500 + 1200 = 10200
             ' exceeds the period and the update is refused.
             If SetDataRow.Item("Period") < GetM1553UsedMCPeriod(MinorCycleID, -1) - GetM1553TransmitItemTime(SetID, _
-                               CurrentMsgSourceID, CurrentMsgDestinationID, SetRow.Item("WordCount")) + GetM1553TransmitItemTime(SetID, MsgSourceID, MsgDestinationID, WordCount) Then
+                               CurrentMsgSourceID, CurrentMsgDestinationID, TransmitItemRow.Item("WordCount")) + GetM1553TransmitItemTime(SetID, MsgSourceID, MsgDestinationID, WordCount) Then
                 m_ErrorText = "You cannot update this transmit item with the current number of words, as the set's minor cycle period is too small."
                 Return -1
             End If
@@ -184,17 +180,16 @@ FoundM1553Values:
             ' Values are only rebuilt when source, destination or word count change. The item's
             ' own row keeps the old fields until the update at the end, so it cannot match itself
             ' in the search below.
-            If ((IsDBNull(SetRow.Item("MsgSourceID")) And MsgSourceID <> -1) Or (Not IsDBNull(SetRow.Item("MsgSourceID")) AndAlso SetRow.Item("MsgSourceID") <> MsgSourceID)) Or ((IsDBNull(SetRow.Item("MsgDestinationID")) And MsgDestinationID <> -1) Or (Not IsDBNull(SetRow.Item("MsgDestinationID")) AndAlso SetRow.Item("MsgDestinationID") <> MsgDestinationID)) Or SetRow.Item("WordCount") <> WordCount Then
+            If ((IsDBNull(TransmitItemRow.Item("MsgSourceID")) And MsgSourceID <> -1) Or (Not IsDBNull(TransmitItemRow.Item("MsgSourceID")) AndAlso TransmitItemRow.Item("MsgSourceID") <> MsgSourceID)) Or ((IsDBNull(TransmitItemRow.Item("MsgDestinationID")) And MsgDestinationID <> -1) Or (Not IsDBNull(TransmitItemRow.Item("MsgDestinationID")) AndAlso TransmitItemRow.Item("MsgDestinationID") <> MsgDestinationID)) Or TransmitItemRow.Item("WordCount") <> WordCount Then
                 ' Delete the existing transmit values and recreate them for this transmit item.
-                TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, ID, "")
-                For Each TransmitItemsRow In TransmitItemsRows
-                    m_DataAccess.DeleteRow(TABLENAME.TRANSMITVALUE, TransmitItemsRow.Item("ID"))
+                TransmitValuesRows = m_DataAccess.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, ID, "")
+                For Each TransmitValuesRow In TransmitValuesRows
+                    m_DataAccess.DeleteRow(TABLENAME.TRANSMITVALUE, TransmitValuesRow.Item("ID"))
                 Next
 
-                CompareTransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
-                For Each CompareTransmitItemsRow In CompareTransmitItemsRows
-                    TransmitItemRow = CompareTransmitItemsRow
-                    TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, TransmitItemRow.Item("ID"), "")
+                MinorCycleRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
+                For Each MinorCycleRow In MinorCycleRows
+                    TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, MinorCycleRow.Item("ID"), "")
                     For Each TransmitItemsRow In TransmitItemsRows
                         If ((IsDBNull(TransmitItemsRow.Item("MsgSourceID")) And MsgSourceID = -1) Or (Not IsDBNull(TransmitItemsRow.Item("MsgSourceID")) AndAlso TransmitItemsRow.Item("MsgSourceID") = MsgSourceID)) And ((IsDBNull(TransmitItemsRow.Item("MsgDestinationID")) And MsgDestinationID = -1) Or (Not IsDBNull(TransmitItemsRow.Item("MsgDestinationID")) AndAlso TransmitItemsRow.Item("MsgDestinationID") = MsgDestinationID)) And TransmitItemsRow.Item("WordCount") = WordCount Then
 
@@ -210,27 +205,26 @@ FoundM1553Values:
                 Next
 FoundM1553Link:
             End If
-        ElseIf Not IsDBNull(SetRow.Item("LabelID")) AndAlso (LabelID <> SetRow.Item("LabelID") Or SDI <> SetRow.Item("SDI") Or Parity <> SetRow.Item("Parity") Or SSM <> SetRow.Item("SSM")) Then
-            Dim CompareTransmitItemsRows As DataRow()
+        ElseIf Not IsDBNull(TransmitItemRow.Item("LabelID")) AndAlso (LabelID <> TransmitItemRow.Item("LabelID") Or SDI <> TransmitItemRow.Item("SDI") Or Parity <> TransmitItemRow.Item("Parity") Or SSM <> TransmitItemRow.Item("SSM")) Then
+            Dim MinorCycleRows As DataRow()
             Dim TransmitItemsRows As DataRow()
             Dim TransmitValuesRows As DataRow()
-            Dim CompareTransmitItemsRow As DataRow
+            Dim MinorCycleRow As DataRow
             Dim TransmitItemsRow As DataRow
             Dim TransmitValuesRow As DataRow
 
             ' Values are only rebuilt when the label or SDI change; a change of SSM or parity
             ' alone keeps them.
-            If LabelID <> SetRow.Item("LabelID") Or SDI <> SetRow.Item("SDI") Then
+            If LabelID <> TransmitItemRow.Item("LabelID") Or SDI <> TransmitItemRow.Item("SDI") Then
                 ' Delete the existing transmit values and recreate them for this transmit item.
-                TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, ID, "")
-                For Each TransmitItemsRow In TransmitItemsRows
-                    m_DataAccess.DeleteRow(TABLENAME.TRANSMITVALUE, TransmitItemsRow.Item("ID"))
+                TransmitValuesRows = m_DataAccess.GetChildRows(TABLENAME.TRANSMITITEM, TABLENAME.TRANSMITVALUE, ID, "")
+                For Each TransmitValuesRow In TransmitValuesRows
+                    m_DataAccess.DeleteRow(TABLENAME.TRANSMITVALUE, TransmitValuesRow.Item("ID"))
                 Next
 
-                CompareTransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
-                For Each CompareTransmitItemsRow In CompareTransmitItemsRows
-                    TransmitItemRow = CompareTransmitItemsRow
-                    TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, TransmitItemRow.Item("ID"), "")
+                MinorCycleRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
+                For Each MinorCycleRow In MinorCycleRows
+                    TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, MinorCycleRow.Item("ID"), "")
                     For Each TransmitItemsRow In TransmitItemsRows
                         If (Not IsDBNull(TransmitItemsRow.Item("LabelID")) AndAlso TransmitItemsRow.Item("LabelID") = LabelID) And TransmitItemsRow.Item("SDI") = SDI Then
 
@@ -248,12 +242,11 @@ FoundA429Link:
 
             ' The SSM and parity are kept the same on every item of the set that shares this label
             ' and SDI.
-            If SSM <> SetRow.Item("SSM") Then
+            If SSM <> TransmitItemRow.Item("SSM") Then
                 ' Now update all the SSM items for the specified label in the whole set.
-                CompareTransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
-                For Each CompareTransmitItemsRow In CompareTransmitItemsRows
-                    TransmitItemRow = CompareTransmitItemsRow
-                    TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, TransmitItemRow.Item("ID"), "")
+                MinorCycleRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
+                For Each MinorCycleRow In MinorCycleRows
+                    TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, MinorCycleRow.Item("ID"), "")
                     For Each TransmitItemsRow In TransmitItemsRows
                         If Not IsDBNull(TransmitItemsRow.Item("LabelID")) AndAlso TransmitItemsRow.Item("LabelID") = LabelID And TransmitItemsRow.Item("SDI") = SDI = True Then
 
@@ -264,12 +257,11 @@ FoundA429Link:
                 Next
             End If
 
-            If Parity <> SetRow.Item("Parity") Then
+            If Parity <> TransmitItemRow.Item("Parity") Then
                 ' Now update all the Parity items for the specified label in the whole set.
-                CompareTransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
-                For Each CompareTransmitItemsRow In CompareTransmitItemsRows
-                    TransmitItemRow = CompareTransmitItemsRow
-                    TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, TransmitItemRow.Item("ID"), "")
+                MinorCycleRows = m_DataAccess.GetChildRows(TABLENAME.TIMINGSET, TABLENAME.MINORCYCLE, SetID, "")
+                For Each MinorCycleRow In MinorCycleRows
+                    TransmitItemsRows = m_DataAccess.GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, MinorCycleRow.Item("ID"), "")
                     For Each TransmitItemsRow In TransmitItemsRows
                         If Not IsDBNull(TransmitItemsRow.Item("LabelID")) AndAlso TransmitItemsRow.Item("LabelID") = LabelID And TransmitItemsRow.Item("SDI") = SDI = True Then
 
@@ -282,7 +274,7 @@ FoundA429Link:
         End If
         ' The stored Index is reused so the name keeps the item's position. This runs whether or
         ' not either branch above was taken.
-        Output = m_DataAccess.Update_TransmitItem(ID, MinorCycleID, GetTransmitItemName(SetRow.Item("Index"), SDI, LabelID, MsgSourceID, MsgDestinationID, WordCount, ModeCode), Comment, SDI, SSM, LabelID, MsgSourceID, MsgDestinationID, WordCount, Bus, Parity)
+        Output = m_DataAccess.Update_TransmitItem(ID, MinorCycleID, GetTransmitItemName(TransmitItemRow.Item("Index"), SDI, LabelID, MsgSourceID, MsgDestinationID, WordCount, ModeCode), Comment, SDI, SSM, LabelID, MsgSourceID, MsgDestinationID, WordCount, Bus, Parity)
 
         ErrorCheck(Output, DATAACCESSMETHOD.Update, "TransmitItem", ID, False, -1)
 
