@@ -388,8 +388,8 @@ Partial Public Class Package
             'if new rtid delete all existing rtemsets 
             'because we are also deleting all of the commandwordset data
             If RTID <> rowRTemRT("RTID") Then
-                For Each rowRTemRT In m_DataAccess.GetChildRows(TABLENAME.RTEMRT, TABLENAME.RTEMSET, ID, "")
-                    m_DataAccess.DeleteRow(TABLENAME.RTEMSET, rowRTemRT("ID"))
+                For Each rowRTemSet As DataRow In m_DataAccess.GetChildRows(TABLENAME.RTEMRT, TABLENAME.RTEMSET, ID, "")
+                    m_DataAccess.DeleteRow(TABLENAME.RTEMSET, rowRTemSet("ID"))
                 Next
             End If
 
@@ -447,17 +447,17 @@ Partial Public Class Package
     Public Function Update_RTemSet(ByVal ID As Long, ByVal Name As String, ByVal Active As Boolean, ByVal Comment As String)
 
         Dim lngReturn As Object
-        Dim lngParentTransmissionDefID As Long
+        Dim lngParentRTemRTID As Long
 
-        'get parent RT Transmission Definition ID
-        lngParentTransmissionDefID = Me.m_DataAccess.GetParentRow(TABLENAME.RTEMSET, ID).Item("ID")
+        'get parent RTemRT ID
+        lngParentRTemRTID = Me.m_DataAccess.GetParentRow(TABLENAME.RTEMSET, ID).Item("ID")
 
         'update rtemset   
-        lngReturn = m_DataAccess.Update_RTemSet(ID, lngParentTransmissionDefID, Name, Active, Comment)
+        lngReturn = m_DataAccess.Update_RTemSet(ID, lngParentRTemRTID, Name, Active, Comment)
 
         'if rtemset active than update the active status
         If Active Then
-            Update_SetActiveRTemSet(lngParentTransmissionDefID, ID)
+            Update_SetActiveRTemSet(lngParentRTemRTID, ID)
         End If
 
         'error check
@@ -470,11 +470,11 @@ Partial Public Class Package
     Public Function Delete_RTemSet(ByVal ID As Long)
 
         Dim lngReturn As Object
-        Dim lngParentTransmissionDefID As Long
+        Dim lngParentRTemRTID As Long
         Dim rowRTemSet As DataRow
 
-        'get parent transmissiondef id
-        lngParentTransmissionDefID = Me.m_DataAccess.GetParentRow(TABLENAME.RTEMSET, ID).Item("ID")
+        'get parent rtemrt id
+        lngParentRTemRTID = Me.m_DataAccess.GetParentRow(TABLENAME.RTEMSET, ID).Item("ID")
 
         'get rtemset row
         rowRTemSet = Me.m_DataAccess.GetRow(TABLENAME.RTEMSET, ID)
@@ -484,20 +484,20 @@ Partial Public Class Package
             'delete rtemset
             lngReturn = m_DataAccess.DeleteRow(TABLENAME.RTEMSET, ID)
             'select first remaining rtemset by index as active
-            Dim rowRTemRTs() As DataRow = m_DataAccess.GetChildRows(TABLENAME.RTEMRT, TABLENAME.RTEMSET, lngParentTransmissionDefID, "Index")
+            Dim rowRTemSets() As DataRow = m_DataAccess.GetChildRows(TABLENAME.RTEMRT, TABLENAME.RTEMSET, lngParentRTemRTID, "Index")
             ' The first remaining set by Index becomes active. When no set remains, no set is
             ' active.
-            If rowRTemRTs.Length > 0 Then Update_SetActiveRTemSet(lngParentTransmissionDefID, rowRTemRTs(0).Item("ID"))
+            If rowRTemSets.Length > 0 Then Update_SetActiveRTemSet(lngParentRTemRTID, rowRTemSets(0).Item("ID"))
             'if inactive than delete
         Else
             lngReturn = m_DataAccess.DeleteRow(TABLENAME.RTEMSET, ID)
         End If
 
         'reindex rtemsets
-        m_DataAccess.ReIndex(TABLENAME.RTEMSET, lngParentTransmissionDefID)
+        m_DataAccess.ReIndex(TABLENAME.RTEMSET, lngParentRTemRTID)
 
         'error check
-        ErrorCheck(lngReturn, DATAACCESSMETHOD.Delete, "RTemSet", ID, False, lngParentTransmissionDefID)
+        ErrorCheck(lngReturn, DATAACCESSMETHOD.Delete, "RTemSet", ID, False, lngParentRTemRTID)
 
         Return lngReturn
 
