@@ -41,13 +41,13 @@ Partial Public Class Package
     End Function
 
     Public Function Delete_RTemTransmitItem(ByVal ID As Long) As Long
-        Dim P_ID As Long
+        Dim ParentID As Long
 
         ' Read the parent ID while the item row still exists, so the change event can still
         ' name its set after the delete.
-        P_ID = CLng(m_DataAccess.GetParentRow(TABLENAME.RTEMTRANSMITITEM, ID).Item("ID"))
+        ParentID = CLng(m_DataAccess.GetParentRow(TABLENAME.RTEMTRANSMITITEM, ID).Item("ID"))
         Delete_RTemTransmitItem = m_DataAccess.DeleteRow(TABLENAME.RTEMTRANSMITITEM, ID)
-        ErrorCheck(Delete_RTemTransmitItem, DATAACCESSMETHOD.Delete, "RTemTransmitItem", ID, False, P_ID)
+        ErrorCheck(Delete_RTemTransmitItem, DATAACCESSMETHOD.Delete, "RTemTransmitItem", ID, False, ParentID)
     End Function
 
     'RTemTransmitValue Object
@@ -175,27 +175,27 @@ Partial Public Class Package
 
     Private Function GetA429UsedMCPeriod(ByVal MinorCycleID As Long, Optional ByVal TransSpeed As Double = -1, Optional ByVal InterwordGap As Long = -1) As Double
         Dim TransmitItemTime As Double
-        Dim PDR, GC_DR, IDR As DataRow
+        Dim SetRow, TransmissionDefRow, ChannelRow As DataRow
 
-        PDR = GetParentRow(TABLENAME.MINORCYCLE, MinorCycleID)
-        GC_DR = GetParentRow(TABLENAME.TIMINGSET, CLng(PDR.Item("ID")))
+        SetRow = GetParentRow(TABLENAME.MINORCYCLE, MinorCycleID)
+        TransmissionDefRow = GetParentRow(TABLENAME.TIMINGSET, CLng(SetRow.Item("ID")))
         ' The timing set's parent is the transmission definition, and the speed comes from the
         ' first channel that uses it.
-        IDR = GetRows(TABLENAME.CHANNEL, "TransmissionDefID = " & GC_DR.Item("ID"), "")(0)
+        ChannelRow = GetRows(TABLENAME.CHANNEL, "TransmissionDefID = " & TransmissionDefRow.Item("ID"), "")(0)
 
         ' -1 means no proposed value, so the stored channel speed or timing-set gap is used
         ' instead, and a real -1 can never be passed in.
-        If TransSpeed = -1 Then TransSpeed = CDbl(IDR.Item("TransSpeed"))
-        If InterwordGap = -1 Then InterwordGap = CLng(PDR.Item("InterwordGap"))
+        If TransSpeed = -1 Then TransSpeed = CDbl(ChannelRow.Item("TransSpeed"))
+        If InterwordGap = -1 Then InterwordGap = CLng(SetRow.Item("InterwordGap"))
 
         ' A stored speed of zero makes this Infinity, so every period check against it fails.
         TransmitItemTime = 1 / TransSpeed 'Period of a bit
 
         GetA429UsedMCPeriod = 0
 
-        Dim I_DR As DataRow
+        Dim TransmitItemRow As DataRow
 
-        For Each I_DR In GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, MinorCycleID, "Index")
+        For Each TransmitItemRow In GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, MinorCycleID, "Index")
             ' Each item is one 32-bit word plus the gap, counted in bit times. Example: 100000
             ' bit/s and a gap of 4 give 36 / 100000 = 0.00036 s per item.
             GetA429UsedMCPeriod += (TransmitItemTime * (32 + InterwordGap))
@@ -203,13 +203,13 @@ Partial Public Class Package
     End Function
 
     Private Function GetA429TransmitItemTime(ByVal SetID As Long) As Double
-        Dim DR, IDR, GC_DR As DataRow
+        Dim DR, ChannelRow, TransmissionDefRow As DataRow
 
         DR = GetRow(TABLENAME.TIMINGSET, SetID)
-        GC_DR = GetParentRow(TABLENAME.TIMINGSET, CLng(DR.Item("ID")))
-        IDR = GetRows(TABLENAME.CHANNEL, "TransmissionDefID = " & GC_DR.Item("ID"), "")(0)
+        TransmissionDefRow = GetParentRow(TABLENAME.TIMINGSET, CLng(DR.Item("ID")))
+        ChannelRow = GetRows(TABLENAME.CHANNEL, "TransmissionDefID = " & TransmissionDefRow.Item("ID"), "")(0)
 
-        GetA429TransmitItemTime = 1 / IDR.Item("TransSpeed") 'Time each bit takes (in seconds).  Word length is 32 bits (including parity).
+        GetA429TransmitItemTime = 1 / ChannelRow.Item("TransSpeed") 'Time each bit takes (in seconds).  Word length is 32 bits (including parity).
 
         Dim InterwordGap As Integer
 
@@ -230,42 +230,42 @@ Partial Public Class Package
     End Function
 
     Private Function GetM1553UsedMCPeriod(ByVal MinorCycleID As Long, Optional ByVal IntermessageGap As Long = -1) As Double
-        Dim SDR, DDR, TDR, PDR As DataRow
+        Dim MsgRow, RTRow, TransmitItemRow, SetRow As DataRow
         Dim Time As Integer
 
-        PDR = GetParentRow(TABLENAME.MINORCYCLE, MinorCycleID)
+        SetRow = GetParentRow(TABLENAME.MINORCYCLE, MinorCycleID)
         ' The gap is read from the timing set's InterwordGap column.
-        If IntermessageGap = -1 Then IntermessageGap = CLng(PDR.Item("InterwordGap"))
+        If IntermessageGap = -1 Then IntermessageGap = CLng(SetRow.Item("InterwordGap"))
 
         GetM1553UsedMCPeriod = 0
 
-        For Each TDR In GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, MinorCycleID, "Index")
+        For Each TransmitItemRow In GetChildRows(TABLENAME.MINORCYCLE, TABLENAME.TRANSMITITEM, MinorCycleID, "Index")
             Time = 0
-            If Not IsDBNull(TDR.Item("MsgSourceID")) Then
-                SDR = GetRow(TABLENAME.MESSAGE, CLng(TDR("MsgSourceID")))
-                DDR = GetParentRow(TABLENAME.MESSAGE, CLng(TDR("MsgSourceID")))
-                If DDR.Item("RTNumber") = 31 Then 'If Source RT is a broadcast RT then there is no status word
+            If Not IsDBNull(TransmitItemRow.Item("MsgSourceID")) Then
+                MsgRow = GetRow(TABLENAME.MESSAGE, CLng(TransmitItemRow("MsgSourceID")))
+                RTRow = GetParentRow(TABLENAME.MESSAGE, CLng(TransmitItemRow("MsgSourceID")))
+                If RTRow.Item("RTNumber") = 31 Then 'If Source RT is a broadcast RT then there is no status word
                     Time += 20
                 Else
                     Time += 20 + 32
                 End If
             End If
-            If Not IsDBNull(TDR.Item("MsgDestinationID")) Then
-                SDR = GetRow(TABLENAME.MESSAGE, CLng(TDR("MsgDestinationID")))
-                DDR = GetParentRow(TABLENAME.MESSAGE, CLng(TDR("MsgDestinationID")))
-                If DDR.Item("RTNumber") = 31 Then 'If Destination RT is a broadcast RT then there is no status word
+            If Not IsDBNull(TransmitItemRow.Item("MsgDestinationID")) Then
+                MsgRow = GetRow(TABLENAME.MESSAGE, CLng(TransmitItemRow("MsgDestinationID")))
+                RTRow = GetParentRow(TABLENAME.MESSAGE, CLng(TransmitItemRow("MsgDestinationID")))
+                If RTRow.Item("RTNumber") = 31 Then 'If Destination RT is a broadcast RT then there is no status word
                     Time += 20
                 Else
                     Time += 20 + 32
                 End If
             End If
-            ' When both source and destination are set, SDR holds the destination message, so
+            ' When both source and destination are set, MsgRow holds the destination message, so
             ' its subaddress decides. Subaddress 0 or 31 marks a mode code, which costs one
             ' word instead of WordCount words.
-            If SDR.Item("SubAddress") = 0 Or SDR.Item("SubAddress") = 31 Then 'Command word. (See above for Status word)
+            If MsgRow.Item("SubAddress") = 0 Or MsgRow.Item("SubAddress") = 31 Then 'Command word. (See above for Status word)
                 Time += 20
             Else 'Data word(s).
-                Time += (TDR.Item("WordCount") * 20)
+                Time += (TransmitItemRow.Item("WordCount") * 20)
             End If
             Time += CInt(IntermessageGap)
             ' Time is in microseconds at 20 per word, and dividing by 1000 returns
@@ -276,18 +276,18 @@ Partial Public Class Package
     End Function
 
     Private Function GetM1553TransmitItemTime(ByVal SetID As Long, ByVal SourceID As Long, ByVal DestinationID As Long, ByVal WordCount As Integer) As Double
-        Dim SDR, DDR, PDR As DataRow
+        Dim MsgRow, RTRow, SetRow As DataRow
         Dim Time As Integer
 
-        PDR = GetRow(TABLENAME.TIMINGSET, SetID)
+        SetRow = GetRow(TABLENAME.TIMINGSET, SetID)
 
         'Create a status word...
         If SourceID <> -1 Then
-            SDR = GetRow(TABLENAME.MESSAGE, SourceID)
-            DDR = GetParentRow(TABLENAME.MESSAGE, SourceID)
+            MsgRow = GetRow(TABLENAME.MESSAGE, SourceID)
+            RTRow = GetParentRow(TABLENAME.MESSAGE, SourceID)
             ' Broadcast RT 31 sends no status word, so it costs 20, and any other RT costs 20
             ' + 32.
-            If DDR.Item("RTNumber") = 31 Then 'If Source RT is a broadcast RT then there is no status word
+            If RTRow.Item("RTNumber") = 31 Then 'If Source RT is a broadcast RT then there is no status word
                 Time += 20
             Else
                 Time += 20 + 32
@@ -296,9 +296,9 @@ Partial Public Class Package
 
         ' -1 means the item has no destination message.
         If DestinationID <> -1 Then
-            SDR = GetRow(TABLENAME.MESSAGE, DestinationID)
-            DDR = GetParentRow(TABLENAME.MESSAGE, DestinationID)
-            If DDR.Item("RTNumber") = 31 Then 'If Destination RT is a broadcast RT then there is no status word
+            MsgRow = GetRow(TABLENAME.MESSAGE, DestinationID)
+            RTRow = GetParentRow(TABLENAME.MESSAGE, DestinationID)
+            If RTRow.Item("RTNumber") = 31 Then 'If Destination RT is a broadcast RT then there is no status word
                 Time += 20
             Else
                 Time += 20 + 32
@@ -307,13 +307,13 @@ Partial Public Class Package
 
         ' Same subaddress rule as in GetM1553UsedMCPeriod, applied to the last message looked
         ' up.
-        If SDR.Item("SubAddress") = 0 Or SDR.Item("SubAddress") = 31 Then 'Command word. (See above for Status word)
+        If MsgRow.Item("SubAddress") = 0 Or MsgRow.Item("SubAddress") = 31 Then 'Command word. (See above for Status word)
             Time += 20
         Else 'Data word(s).
             Time += (WordCount * 20)
         End If
 
-        Time += PDR.Item("InterwordGap")
+        Time += SetRow.Item("InterwordGap")
 
         ' Microseconds to milliseconds.
         Return (Time / 1000)
